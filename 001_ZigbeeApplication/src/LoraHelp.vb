@@ -1,0 +1,16 @@
+Public Class LoraHelp
+
+    Private Sub LoraHelp_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+
+        ' Image.FromFile keeps the file locked while the image lives; a missing file throws.
+        If languageSelect.language = language.Chinese Then
+            PictureBox1.Image = Image.FromFile(Parameter.fHelpLoraMeshC)
+        Else
+            PictureBox1.Image = Image.FromFile(Parameter.fHelpLoraMeshC)
+        End If
+
+        Me.Text = languageSelect.T399(languageSelect.language)
+
+    End Sub
+
+End Class
