@@ -659,7 +659,7 @@ Public Class FSKSet
         RichTextBox1.Text = ""
         System.Threading.Thread.Sleep(100)
         RichTextBox1.Text = RichTextBox1.Text + languageSelect.T370(languageSelect.language) + vbCrLf
-        For i = 0 To loraSettingParameter.Ins_ReadModule.Length - 1
+        For i = 0 To FSKSetParameter.FSKIns_ReadModule.Length - 1
             dis = dis & (publicFunction.value_to_Hex_String(FSKSetParameter.FSKIns_ReadModule(i)) & " ")
         Next
         RichTextBox1.Text = RichTextBox1.Text + dis + vbCrLf + vbCrLf

@@ -819,4 +819,123 @@ gotoLine:
     Public Sub init_Customer()
 
     End Sub
+
+    ''' <summary>
+    ''' Writes the current language's texts into the location window's controls. It can run more
+    ''' than once, so calling it again after changing language switches the window. Referring to
+    ''' Form4 by class name uses the Visual Basic default instance, so these texts land on that
+    ''' instance and not on any separately constructed Form4.
+    ''' </summary>
+    Public Sub form4LanguageSelect()
+        'Language
+        Form4.Text = T007(language) & buildData
+        Form4.GroupBox1.Text = T008(language)
+        Form4.GroupBox2.Text = T009(language)
+        Form4.GroupBox3.Text = T010(language)
+
+        Form4.TabControl1.TabPages(0).Text = T011(language)
+        Form4.TabControl1.TabPages(1).Text = T012(language)
+        Form4.TabControl1.TabPages(2).Text = T013(language)
+        Form4.TabControl1.TabPages(3).Text = T014(language)
+        Form4.TabControl1.TabPages(4).Text = T015(language)
+        Form4.TabControl1.TabPages(5).Text = T016(language)
+        ' Index 6 is skipped and keeps its designer caption. Index 7 requires the tab control to
+        ' have at least eight pages, otherwise the indexer throws ArgumentOutOfRangeException.
+        Form4.TabControl1.TabPages(7).Text = T242(language)
+
+        Form4.RadioButton1.Text = T017(language)
+        Form4.RadioButton2.Text = T018(language)
+        ' CheckBox1 and CheckBox2 show the same ALL text but read T019 and T020 respectively. Edit
+        ' the array that belongs to the control you mean to change.
+        Form4.CheckBox1.Text = T019(language)
+        Form4.CheckBox2.Text = T020(language)
+        Form4.GroupBox4.Text = T021(language)
+
+        ' Columns are addressed by position here, so the designer's column order must match Card
+        ' Number, Description, Name, Alarm area. Reordering the columns silently swaps the
+        ' headers.
+        Form4.DataGridView3.Columns(0).HeaderText = T022(language)
+        Form4.DataGridView3.Columns(1).HeaderText = T023(language)
+        ' T024 and T028 are identical Name texts bound to different grids. Keeping them separate
+        ' lets one header change without the other.
+        Form4.DataGridView3.Columns(2).HeaderText = T024(language)
+        Form4.DataGridView3.Columns(3).HeaderText = T025(language)
+        ' Also positional: Address, Description and Name must stay the first three columns of
+        ' DataGridView4.
+        Form4.DataGridView4.Columns(0).HeaderText = T026(language)
+        Form4.DataGridView4.Columns(1).HeaderText = T027(language)
+        Form4.DataGridView4.Columns(2).HeaderText = T028(language)
+
+        ' Button30 and Button40 both read SAVE, from T029 and T030. Button31 and Button41 both
+        ' read HELP, from T031 and T037. Each button has its own array, so changing one caption
+        ' does not touch the other.
+        Form4.Button30.Text = T029(language)
+        Form4.Button31.Text = T031(language)
+        Form4.Button40.Text = T030(language)
+        Form4.Button41.Text = T037(language)
+
+        ' Only the connect captions T043 and T044 are assigned in this routine. The disconnect
+        ' captions T045 and T046 are not set here.
+        Form4.Button1.Text = T043(language)
+        Form4.Button2.Text = T044(language)
+
+        Form4.Label2.Text = T239(language)
+        Form4.Label3.Text = T240(language)
+        Form4.Label4.Text = T241(language)
+
+        Form4.Button3.Text = T243(language)
+        Form4.Button4.Text = T244(language)
+
+        ' These lookups use the designer's column Name, not its header text. A renamed column
+        ' breaks the match even though the grid looks unchanged.
+        Form4.DataGridView1.Columns("Column25").HeaderText = T252(language)
+        Form4.DataGridView1.Columns("Column31").HeaderText = T253(language)
+        Form4.DataGridView1.Columns("Column32").HeaderText = T254(language)
+        Form4.DataGridView1.Columns("Column26").HeaderText = T255(language)
+        Form4.DataGridView1.Columns("Column27").HeaderText = T256(language)
+        Form4.DataGridView1.Columns("Column33").HeaderText = T257(language)
+        Form4.DataGridView1.Columns("Column34").HeaderText = T258(language)
+        Form4.DataGridView1.Columns("Column28").HeaderText = T259(language)
+        Form4.DataGridView1.Columns("Column29").HeaderText = T260(language)
+        ' Column28, Column35, Column37 and the column named 时间 all take their header from T259.
+        ' T261 holds the same text but is not read, so changing T261 has no effect on this grid.
+        Form4.DataGridView1.Columns("Column35").HeaderText = T259(language)
+        Form4.DataGridView1.Columns("Column36").HeaderText = T262(language)
+        Form4.DataGridView1.Columns("Column37").HeaderText = T259(language)
+        Form4.DataGridView1.Columns("Column30").HeaderText = T263(language)
+        Form4.DataGridView1.Columns("Column38").HeaderText = T264(language)
+        ' This column's Name is the Chinese wording itself. It stays the lookup key in both
+        ' languages and must not be translated here.
+        Form4.DataGridView1.Columns("手腕断开报警").HeaderText = T265(language)
+        Form4.DataGridView1.Columns("时间").HeaderText = T259(language) '时间
+
+        ' Items are looked up by their Name key. The keys m01 to m03 and ToolStripMenuItem1 onward
+        ' must match the designer names exactly.
+        Form4.ContextMenuStrip2.Items("m01").Text = T266(language)
+        Form4.ContextMenuStrip2.Items("m02").Text = T267(language)
+        Form4.ContextMenuStrip2.Items("m03").Text = T268(language)
+
+        Form4.ContextMenuStrip1.Items("ToolStripMenuItem1").Text = T269(language)
+        Form4.ContextMenuStrip1.Items("ToolStripMenuItem2").Text = T270(language)
+        Form4.ContextMenuStrip1.Items("ToolStripMenuItem3").Text = T271(language)
+        Form4.ContextMenuStrip1.Items("ToolStripMenuItem4").Text = T272(language)
+        Form4.ContextMenuStrip1.Items("ToolStripMenuItem5").Text = T273(language)
+        Form4.ContextMenuStrip1.Items("ToolStripMenuItem6").Text = T274(language)
+        ' ToolStripMenuItem7 is not captioned here and keeps whatever text the designer gave it.
+        Form4.ContextMenuStrip1.Items("ToolStripMenuItem8").Text = T275(language)
+        Form4.ContextMenuStrip1.Items("ToolStripMenuItem9").Text = T276(language)
+
+        ' Column16 reuses T252, the card-number header of the main grid, so editing T252 renames
+        ' both grids.
+        Form4.DataGridView2.Columns("Column15").HeaderText = T296(language)
+        Form4.DataGridView2.Columns("Column16").HeaderText = T252(language)
+        Form4.DataGridView2.Columns("Column17").HeaderText = T297(language)
+        Form4.DataGridView2.Columns("Column18").HeaderText = T298(language)
+        Form4.DataGridView2.Columns("Column19").HeaderText = T299(language)
+        Form4.DataGridView2.Columns("Column20").HeaderText = T300(language)
+        Form4.DataGridView2.Columns("Column21").HeaderText = T301(language)
+        Form4.DataGridView2.Columns("Column22").HeaderText = T302(language)
+        Form4.DataGridView2.Columns("Column23").HeaderText = T303(language)
+        Form4.DataGridView2.Columns("Column24").HeaderText = T304(language)
+    End Sub
 End Module

@@ -3,7 +3,7 @@ Public Class LoraHelp
     Private Sub LoraHelp_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         ' Image.FromFile keeps the file locked while the image lives; a missing file throws.
-        If languageSelect.language = language.Chinese Then
+        If languageSelect.language = 0 Then
             PictureBox1.Image = Image.FromFile(Parameter.fHelpLoraMeshC)
         Else
             PictureBox1.Image = Image.FromFile(Parameter.fHelpLoraMeshC)

@@ -7,10 +7,27 @@ Partial Public Class ZigbeeConfigCC2650
     ''' <summary>
     ''' Only the first 9 bytes of this array are sent, when the form closes.
     ''' </summary>
-    Public Get_Config_ResetInstruction() As Byte
+    Public Get_Config_ResetInstruction() As Byte = {&HFC, &H6, &H6, &H44, &H54, &H4B, &HAA, &HBB, &H50}
 
 
-    Public String_EncriptionSelect() As String
+    ''' <summary>
+    ''' Entry 1 means a key is used, entry 2 none.
+    ''' </summary>
+    Public String_EncriptionSelect() As String = {"没有定义", T202(language), T203(language)}
+    ''' <summary>
+    ''' The FSK screen's tables serve this window too; entry 0 is never offered.
+    ''' </summary>
+    Public String_pointType() As String = FSKString_pointType
+    Public String_TransferType() As String = FSKString_TransferType
+    Public String_AntennaSelect() As String = FSKString_AntennaSelect
+    Public String_BraudRate() As String = FSKString_BraudRate
+    Public String_DataBits() As String = FSKString_DataBits
+    Public String_DataStopBits() As String = FSKString_DataStopBits
+    Public String_DataXiaoYanBit() As String = FSKString_DataXiaoYanBit
+    ''' <summary>
+    ''' Channels 11 to 26 at entries 1 to 16.
+    ''' </summary>
+    Public String_Channel() As String = {"没有定义", "11", "12", "13", "14", "15", "16", "17", "18", "19", "20", "21", "22", "23", "24", "25", "26"}
     ''' <summary>
     ''' Stage counter for Timer6_Tick; it is 0 when no display run is active.
     ''' </summary>
@@ -100,7 +117,7 @@ Partial Public Class ZigbeeConfigCC2650
     ''' the sequence only continues through a branch that restarts it, and the count must pass
     ''' through 8 to reach 11.
     ''' </summary>
-    Private Sub Timer6_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer6_Tick(sender As Object, e As EventArgs) Handles Timer6.Tick
         Timer6.Enabled = False
         display_count += 1
         If display_count < 8 Then
@@ -133,6 +150,7 @@ Partial Public Class ZigbeeConfigCC2650
             Call ProhibitComboboxWrite()
             is_ButtonDown = False
             criticalTextIsChanging = False
+            Call displayWriteInstruction()
         End If
     End Sub
 
@@ -152,7 +170,7 @@ Partial Public Class ZigbeeConfigCC2650
         Button5.Enabled = True
     End Sub
 
-    Private Sub Button5_Click(sender As Object, e As EventArgs)
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         Form9.Show()
     End Sub
 
@@ -245,7 +263,7 @@ Partial Public Class ZigbeeConfigCC2650
     ''' written, so Get_Config_ResetInstruction must hold at least 9. A shorter or unset array
     ''' throws, the error is swallowed and no reset is sent.
     ''' </summary>
-    Private Sub ZigbeeConfigCC2650_FormClosed(sender As Object, e As FormClosedEventArgs)
+    Private Sub ZigbeeConfigCC2650_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         Try
             If MyComPort.IsOpen = False Then
                 MyComPort.Open()
@@ -284,7 +302,7 @@ Partial Public Class ZigbeeConfigCC2650
 
     End Sub
 
-    Private Sub Timer7_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer7_Tick(sender As Object, e As EventArgs) Handles Timer7.Tick
         Timer7.Enabled = False
         RichTextBox1.Text = RichTextBox1.Text + T180(language) + vbNewLine
 
@@ -305,19 +323,19 @@ Partial Public Class ZigbeeConfigCC2650
 
     End Sub
 
-    Private Sub ComboBox9_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox9_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox9.SelectedIndexChanged
         Call displayWriteInstruction()
     End Sub
 
-    Private Sub ComboBox17_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox17_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox17.SelectedIndexChanged
         Call displayWriteInstruction()
     End Sub
 
-    Private Sub ComboBox4_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox4_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox4.SelectedIndexChanged
         Call displayWriteInstruction()
     End Sub
 
-    Private Sub ComboBox14_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox14_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox14.SelectedIndexChanged
         Call displayWriteInstruction()
     End Sub
 
@@ -325,59 +343,59 @@ Partial Public Class ZigbeeConfigCC2650
     ''' Only a complete two-character entry rebuilds the instruction. Shorter or longer text leaves
     ''' the last shown instruction in place.
     ''' </summary>
-    Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs) Handles TextBox2.TextChanged
         If TextBox2.Text.Length = 2 Then
             Call displayWriteInstruction()
         End If
     End Sub
 
-    Private Sub TextBox5_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox5_TextChanged(sender As Object, e As EventArgs) Handles TextBox5.TextChanged
         If TextBox5.Text.Length = 2 Then
             Call displayWriteInstruction()
         End If
     End Sub
 
-    Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox5_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox5.SelectedIndexChanged
         Call displayWriteInstruction()
     End Sub
 
-    Private Sub ComboBox6_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox6_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox6.SelectedIndexChanged
         Call displayWriteInstruction()
     End Sub
 
-    Private Sub ComboBox7_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox7_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox7.SelectedIndexChanged
         Call displayWriteInstruction()
     End Sub
 
-    Private Sub ComboBox8_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox8_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox8.SelectedIndexChanged
         Call displayWriteInstruction()
     End Sub
 
-    Private Sub TextBox11_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox11_TextChanged(sender As Object, e As EventArgs) Handles TextBox11.TextChanged
         If TextBox11.Text.Length = 2 Then
             Call displayWriteInstruction()
         End If
     End Sub
 
-    Private Sub TextBox8_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox8_TextChanged(sender As Object, e As EventArgs) Handles TextBox8.TextChanged
         If TextBox8.Text.Length = 2 Then
             Call displayWriteInstruction()
         End If
     End Sub
 
-    Private Sub ComboBox13_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox13_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox13.SelectedIndexChanged
         Call displayWriteInstruction()
     End Sub
 
-    Private Sub ComboBox12_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox12_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox12.SelectedIndexChanged
         Call displayWriteInstruction()
     End Sub
 
-    Private Sub ComboBox11_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox11_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox11.SelectedIndexChanged
         Call displayWriteInstruction()
     End Sub
 
-    Private Sub ComboBox10_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox10_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox10.SelectedIndexChanged
         Call displayWriteInstruction()
     End Sub
 
@@ -509,7 +527,7 @@ Partial Public Class ZigbeeConfigCC2650
         criticalTextIsChanging = False
     End Sub
 
-    Private Sub ComboBox18_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox18_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox18.SelectedIndexChanged
 
         ' The flag test stops the ComboBox18.Text assignment inside openMima_useMima and
         ' openMima_notuseMima from calling those routines again.
@@ -525,39 +543,228 @@ Partial Public Class ZigbeeConfigCC2650
 
     End Sub
 
-    Private Sub TextBox13_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox13_TextChanged(sender As Object, e As EventArgs) Handles TextBox13.TextChanged
         If TextBox13.Text.Length = 2 And criticalTextIsChanging = False Then
             Call displayWriteInstruction()
         End If
     End Sub
 
-    Private Sub TextBox14_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox14_TextChanged(sender As Object, e As EventArgs) Handles TextBox14.TextChanged
         If TextBox14.Text.Length = 2 And criticalTextIsChanging = False Then
             Call displayWriteInstruction()
         End If
     End Sub
 
 
-    Private Sub TextBox15_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox15_TextChanged(sender As Object, e As EventArgs) Handles TextBox15.TextChanged
         If TextBox15.Text.Length = 2 And criticalTextIsChanging = False Then
             Call displayWriteInstruction()
         End If
     End Sub
 
-    Private Sub TextBox16_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox16_TextChanged(sender As Object, e As EventArgs) Handles TextBox16.TextChanged
         If TextBox16.Text.Length = 2 And criticalTextIsChanging = False Then
             Call displayWriteInstruction()
         End If
     End Sub
 
-    Private Sub ComboBox16_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox16_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox16.SelectedIndexChanged
         If criticalTextIsChanging = False Then
             Call displayWriteInstruction()
         End If
     End Sub
 
-    Private Sub Button3_ChangeUICues(sender As Object, e As UICuesEventArgs)
+    Private Sub Button3_ChangeUICues(sender As Object, e As UICuesEventArgs) Handles Button3.ChangeUICues
 
+    End Sub
+#End Region
+
+#Region "Link, read, write and reset"
+
+    ''' <summary>
+    ''' Fills the lists and the ports, sets the texts of the chosen language and leaves only the
+    ''' link button usable. Rebuilding the write frame is allowed only once this has run.
+    ''' </summary>
+    Private Sub ZigbeeConfigCC2650_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        For Each portName As String In IO.Ports.SerialPort.GetPortNames()
+            ComboBox1.Items.Add(portName)
+        Next
+        If ComboBox1.Items.Count >= 1 Then
+            ComboBox1.Text = ComboBox1.Items(0)
+        End If
+        fillList(ComboBox19, String_BraudRate, 1, 8)
+        ComboBox19.Text = String_BraudRate(8)
+
+        fillList(ComboBox2, String_pointType, 1, 3)
+        fillList(ComboBox16, String_pointType, 2, 3)
+        fillList(ComboBox3, String_Channel, 1, 16)
+        fillList(ComboBox15, String_Channel, 1, 16)
+        fillList(ComboBox4, String_TransferType, 1, 5)
+        fillList(ComboBox14, String_TransferType, 1, 5)
+        fillList(ComboBox5, String_BraudRate, 1, 8)
+        fillList(ComboBox13, String_BraudRate, 1, 8)
+        fillList(ComboBox6, String_DataBits, 1, 1)
+        fillList(ComboBox12, String_DataBits, 1, 1)
+        fillList(ComboBox7, String_DataStopBits, 1, 1)
+        fillList(ComboBox11, String_DataStopBits, 1, 1)
+        fillList(ComboBox8, String_DataXiaoYanBit, 1, 3)
+        fillList(ComboBox10, String_DataXiaoYanBit, 1, 3)
+        fillList(ComboBox9, String_AntennaSelect, 1, 2)
+        fillList(ComboBox17, String_AntennaSelect, 1, 2)
+        fillList(ComboBox18, String_EncriptionSelect, 1, 2)
+
+        ZigbeeConfigLanguageSelect()
+        initStatus()
+        ZigbeeConfigCC2650_isLoaded = True
+    End Sub
+
+    Private Sub fillList(ByVal box As ComboBox, ByVal table() As String, ByVal first As Integer, ByVal last As Integer)
+        For index As Integer = first To last
+            box.Items.Add(table(index))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Locks every button; initStatus then opens Button1 alone.
+    ''' </summary>
+    Private Sub allDisable()
+        Call allButton_Disable()
+        Button5.Enabled = False
+    End Sub
+
+    ''' <summary>
+    ''' Shows the read reply in the log over Timer6's stages 1 to 7: the reply bytes, the MAC
+    ''' address (bytes 20 to 27) and the short address (bytes 44 and 45). A short address of FFFE
+    ''' or FFFF means the module has not joined a network.
+    ''' </summary>
+    Private Sub display_AllReadData(ByVal input() As Byte)
+        Select Case display_count
+            Case 1
+                RichTextBox1.Text = T135(language) + vbNewLine
+            Case 2
+                RichTextBox1.Text = RichTextBox1.Text + hexText(input, 0, input.Length) + vbNewLine + vbNewLine
+            Case 3
+                RichTextBox1.Text = RichTextBox1.Text + T148(language) + ": " + hexText(input, 20, 8) + vbNewLine
+            Case 4
+                RichTextBox1.Text = RichTextBox1.Text + T146(language) + ": " + hexText(input, 44, 2)
+                If input(44) = &HFF And input(45) >= &HFE Then
+                    RichTextBox1.Text = RichTextBox1.Text + " " + T147(language)
+                End If
+                RichTextBox1.Text = RichTextBox1.Text + vbNewLine + vbNewLine
+        End Select
+    End Sub
+
+    Private Function hexText(ByVal data() As Byte, ByVal start As Integer, ByVal count As Integer) As String
+        Dim temp_String As String = ""
+        For i = start To start + count - 1
+            temp_String = temp_String + value_to_Hex_String(data(i)) + " "
+        Next
+        Return temp_String
+    End Function
+
+    ''' <summary>
+    ''' Sends the first count bytes of frame and returns what arrived within 300 ms; an empty
+    ''' array when the port is closed or nothing came.
+    ''' </summary>
+    Private Function sendAndReceive(ByVal frame() As Byte, ByVal count As Integer) As Byte()
+        Dim reply(-1) As Byte
+        If MyComPort.IsOpen Then
+            MyComPort.DiscardInBuffer()
+            MyComPort.Write(frame, 0, count)
+            System.Threading.Thread.Sleep(300)
+            ReDim reply(MyComPort.BytesToRead - 1)
+            For i = 0 To reply.Length - 1
+                reply(i) = MyComPort.ReadByte()
+            Next
+        End If
+        Return reply
+    End Function
+
+    ''' <summary>
+    ''' T129 links: the link frame goes out at the chosen port and baud rate, and a 10-byte answer
+    ''' FA 06 0A 01 ... hands its version byte to ModuleConfigLinked. T136 unlinks.
+    ''' </summary>
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        If configUartIsOpen Then
+            If MyComPort.IsOpen Then
+                MyComPort.Close()
+            End If
+            initStatus()
+            Exit Sub
+        End If
+
+        Dim reply(-1) As Byte
+        Try
+            MyComPort.PortName = ComboBox1.Text
+            MyComPort.BaudRate = ComboBox19.Text
+            MyComPort.Parity = IO.Ports.Parity.None
+            MyComPort.Open()
+            reply = sendAndReceive(FSKIns_LinkModule, 7)
+        Catch ex As Exception
+            RichTextBox1.Text = T134(language)
+        End Try
+
+        If reply.Length = 10 AndAlso reply(0) = &HFA AndAlso reply(1) = 6 AndAlso reply(2) = &HA AndAlso reply(3) = 1 Then
+            configUartIsOpen = True
+            is_ButtonDown = True
+            ModuleConfigLinked(reply)
+            FirmwareVersionAbove72 = ModuleVersion > 72
+            closeMima()
+            Label8.BackColor = Color.Green
+            Label8.ForeColor = Color.Green
+            Label9.Text = T137(language) + ModuleVersion.ToString
+            Label10.Text = T138(language) + ComboBox19.Text
+            Button1.Text = T136(language)
+            Button2.Enabled = True
+            Button5.Enabled = True
+            is_ButtonDown = False
+            claerAllAfterLinked()
+        Else
+            If MyComPort.IsOpen Then
+                MyComPort.Close()
+            End If
+            Label9.Text = T140(language)
+            Label10.Text = T141(language)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Sends the read frame. An answer FA n 0A 02 of the length this version sends, with a right
+    ''' checksum, is shown by Timer6 stage by stage; anything else gives T181.
+    ''' </summary>
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Dim reply() As Byte = sendAndReceive(FSKIns_ReadModule, 7)
+        Dim replyLength As Integer = If(FirmwareVersionAbove72, 53, 47)
+        If reply.Length = replyLength AndAlso reply(0) = &HFA AndAlso reply(1) = replyLength - 4 AndAlso reply(2) = &HA AndAlso reply(3) = 2 AndAlso reply(replyLength - 1) = SupperPointData.getXY(reply, replyLength) Then
+            is_ButtonDown = True
+            criticalTextIsChanging = True
+            Call allButton_Disable()
+            Call AllowComboboxWrite()
+            Call ClearWriteAreaDisplay()
+            display_data = reply
+            display_count = 0
+            Timer6.Interval = 100
+            Timer6.Enabled = True
+        Else
+            RichTextBox1.Text = RichTextBox1.Text + vbNewLine + T181(language) + vbNewLine
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Sends the last write frame built by readTheWriteArea; the answer FA 01 0A means written.
+    ''' </summary>
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        Dim reply() As Byte = sendAndReceive(config_writeAll_instruction, config_writeAll_instruction.Length)
+        If reply.Length >= 3 AndAlso reply(0) = &HFA AndAlso reply(1) = 1 AndAlso reply(2) = &HA Then
+            RichTextBox1.Text = RichTextBox1.Text + T142(language) + vbNewLine + T143(language) + vbNewLine
+        Else
+            RichTextBox1.Text = RichTextBox1.Text + T179(language) + vbNewLine
+        End If
+    End Sub
+
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        Dim reply() As Byte = sendAndReceive(Get_Config_ResetInstruction, 9)
+        RichTextBox1.Text = RichTextBox1.Text + T144(language) + vbNewLine + T135(language) + hexText(reply, 0, reply.Length) + vbNewLine
     End Sub
 #End Region
 

@@ -331,7 +331,7 @@ Partial Public Class ZigbeeConfigCC2650
             Next
 
 
-            data(35) = Config_CalcuXY(data)
+            data(35) = SupperPointData.getXY(data, 36)
 
 
         Else
@@ -778,10 +778,9 @@ Partial Public Class ZigbeeConfigCC2650
                 data(40) = 20
             End If
 
-            ' The check byte must be computed last, over the whole array. Its own slot is still 0
-            ' when Config_CalcuXY reads it, and any byte written after this call would not be
-            ' covered.
-            data(41) = Config_CalcuXY(data)
+            ' The check byte must be computed last, over bytes 0 to 40; any byte written after
+            ' this call would not be covered.
+            data(41) = SupperPointData.getXY(data, 42)
 
         End If
 
@@ -834,7 +833,7 @@ Partial Public Class ZigbeeConfigCC2650
     '''''''''''''''''''''''------------------
     '模式选择
     '''''''''''''''''''''''''''''''''''
-    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox2.SelectedIndexChanged
         ' For the coordinator (type 1), the form widens and the second group is seeded from the
         ' local endpoint, cluster, channel and transfer type. The second node type defaults to 2.
         If ComboBox2.Text = String_pointType(1) Then
@@ -925,7 +924,7 @@ Partial Public Class ZigbeeConfigCC2650
     ''''''''''''''''''''''------------------
     '地址变化
     '''''''''''''''''''''''''''''''''''
-    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
         ' The mirror is updated on every keystroke. The packet is rebuilt only at two characters,
         ' the length checkInputParameters accepts, and only while criticalTextIsChanging is False,
         ' so bulk updates do not trigger rebuilds.
@@ -934,7 +933,7 @@ Partial Public Class ZigbeeConfigCC2650
             displayWriteInstruction()
         End If
     End Sub
-    Private Sub TextBox4_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBox4_TextChanged(sender As Object, e As EventArgs) Handles TextBox4.TextChanged
         ' Same rule as TextBox1, for the local cluster and its mirror TextBox9.
         TextBox9.Text = TextBox4.Text
         If TextBox4.Text.Length = 2 And criticalTextIsChanging = False Then
@@ -945,7 +944,7 @@ Partial Public Class ZigbeeConfigCC2650
     ''''''''''''''''''''''------------------
     '信道变化
     '''''''''''''''''''''''''''''''''''
-    Private Sub ComboBox3_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBox3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox3.SelectedIndexChanged
         ' The channel is mirrored into the second group before rebuilding, because
         ' readTheWriteArea copies byte 6 into byte 22 anyway.
         ComboBox15.Text = ComboBox3.Text
