@@ -1435,7 +1435,7 @@ Public Class FSKSet
 
         FSKSetParameter.FSKIns_WriteModule(point + 2) = temp1
         FSKSetParameter.FSKIns_WriteModule(point + 3) = temp2
-        FSKSetParameter.FSKIns_WriteModule(point + 4) = FSKSetParameter.FSKconfig.channel + 29
+        FSKSetParameter.FSKIns_WriteModule(point + 4) = FSKSetParameter.FSKconfig.channel
         FSKSetParameter.FSKIns_WriteModule(point + 5) = FSKSetParameter.FSKconfig.transModel
 
         temp1 = FSKSetParameter.FSKconfig.userAdd \ 256
@@ -1503,7 +1503,7 @@ Public Class FSKSet
         FSKSetParameter.FSKIns_WriteModule(point + 37) = FSKSetParameter.FSKconfig.securityCode(2)
         FSKSetParameter.FSKIns_WriteModule(point + 38) = FSKSetParameter.FSKconfig.securityCode(3)
 
-        FSKSetParameter.FSKIns_WriteModule(point + 39) = FSKSetParameter.FSKconfig.loraTotalSetting + 5
+        FSKSetParameter.FSKIns_WriteModule(point + 39) = FSKSetParameter.FSKconfig.loraTotalSetting
         ' The checksum covers bytes 0 to 46, with index 46 itself still 0 at this point.
         FSKSetParameter.FSKIns_WriteModule(point + 40) = SupperPointData.getXY(FSKSetParameter.FSKIns_WriteModule, 47)
 

@@ -11,6 +11,7 @@ Public Class StandIn
     Public ReadOnly Port As String
     Public ReadOnly Received As New List(Of String)
     Private ReadOnly processes As New List(Of Process)
+    Private standIn As Process
 
     ''' <summary>
     ''' kind Nothing leaves the line without a module: nothing answers.
@@ -22,7 +23,7 @@ Public Class StandIn
         Screen.PumpUntil(Function() File.Exists(Port) AndAlso File.Exists(name & "-dev"), "socat's pair")
         If kind IsNot Nothing Then
             Dim exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ModuleStandIn.exe")
-            Dim standIn = start("mono", $"{exe} --port {name}-dev --kind {kind} --version {version}")
+            standIn = start("mono", $"{exe} --port {name}-dev --kind {kind} --version {version}")
             AddHandler standIn.OutputDataReceived, Sub(s, e)
                                                        If e.Data IsNot Nothing Then
                                                            SyncLock Received
@@ -41,6 +42,14 @@ Public Class StandIn
         processes.Add(started)
         Return started
     End Function
+
+    ''' <summary>
+    ''' Takes the module off the line; the port stays, and nothing answers any more.
+    ''' </summary>
+    Public Sub StopModule()
+        standIn.Kill()
+        standIn.WaitForExit()
+    End Sub
 
     Public Function Frames(ByVal prefix As String) As List(Of String)
         SyncLock Received
