@@ -117,7 +117,7 @@ Partial Class ZigbeeConfigCC2650
         Me.GroupBox1.Controls.Add(Me.Label10)
         Me.GroupBox1.Location = New System.Drawing.Point(12, 12)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(600, 75)
+        Me.GroupBox1.Size = New System.Drawing.Size(520, 75)
         Me.GroupBox1.TabIndex = 0
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "GroupBox1"
@@ -161,7 +161,7 @@ Partial Class ZigbeeConfigCC2650
         Me.GroupBox2.Controls.Add(Me.Button5)
         Me.GroupBox2.Location = New System.Drawing.Point(12, 93)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(600, 250)
+        Me.GroupBox2.Size = New System.Drawing.Size(520, 250)
         Me.GroupBox2.TabIndex = 1
         Me.GroupBox2.TabStop = False
         Me.GroupBox2.Text = "GroupBox2"
@@ -171,7 +171,7 @@ Partial Class ZigbeeConfigCC2650
         Me.GroupBox3.Controls.Add(Me.RichTextBox1)
         Me.GroupBox3.Location = New System.Drawing.Point(12, 349)
         Me.GroupBox3.Name = "GroupBox3"
-        Me.GroupBox3.Size = New System.Drawing.Size(600, 210)
+        Me.GroupBox3.Size = New System.Drawing.Size(520, 210)
         Me.GroupBox3.TabIndex = 2
         Me.GroupBox3.TabStop = False
         Me.GroupBox3.Text = "GroupBox3"
@@ -203,9 +203,9 @@ Partial Class ZigbeeConfigCC2650
         Me.GroupBox4.Controls.Add(Me.Label20)
         Me.GroupBox4.Controls.Add(Me.TextBox10)
         Me.GroupBox4.Controls.Add(Me.TextBox7)
-        Me.GroupBox4.Location = New System.Drawing.Point(625, 93)
+        Me.GroupBox4.Location = New System.Drawing.Point(540, 93)
         Me.GroupBox4.Name = "GroupBox4"
-        Me.GroupBox4.Size = New System.Drawing.Size(270, 466)
+        Me.GroupBox4.Size = New System.Drawing.Size(235, 466)
         Me.GroupBox4.TabIndex = 3
         Me.GroupBox4.TabStop = False
         Me.GroupBox4.Text = "GroupBox4"
@@ -222,7 +222,7 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox1
         '
         Me.ComboBox1.FormattingEnabled = True
-        Me.ComboBox1.Location = New System.Drawing.Point(70, 20)
+        Me.ComboBox1.Location = New System.Drawing.Point(60, 20)
         Me.ComboBox1.Name = "ComboBox1"
         Me.ComboBox1.Size = New System.Drawing.Size(100, 20)
         Me.ComboBox1.TabIndex = 1
@@ -230,7 +230,7 @@ Partial Class ZigbeeConfigCC2650
         'Label29
         '
         Me.Label29.AutoSize = True
-        Me.Label29.Location = New System.Drawing.Point(190, 24)
+        Me.Label29.Location = New System.Drawing.Point(175, 24)
         Me.Label29.Name = "Label29"
         Me.Label29.Size = New System.Drawing.Size(41, 12)
         Me.Label29.TabIndex = 2
@@ -239,16 +239,16 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox19
         '
         Me.ComboBox19.FormattingEnabled = True
-        Me.ComboBox19.Location = New System.Drawing.Point(280, 20)
+        Me.ComboBox19.Location = New System.Drawing.Point(240, 20)
         Me.ComboBox19.Name = "ComboBox19"
-        Me.ComboBox19.Size = New System.Drawing.Size(100, 20)
+        Me.ComboBox19.Size = New System.Drawing.Size(80, 20)
         Me.ComboBox19.TabIndex = 3
         '
         'Button1
         '
-        Me.Button1.Location = New System.Drawing.Point(400, 16)
+        Me.Button1.Location = New System.Drawing.Point(330, 16)
         Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(110, 28)
+        Me.Button1.Size = New System.Drawing.Size(100, 28)
         Me.Button1.TabIndex = 4
         Me.Button1.Text = "Button1"
         Me.Button1.UseVisualStyleBackColor = True
@@ -256,7 +256,7 @@ Partial Class ZigbeeConfigCC2650
         'Label8
         '
         Me.Label8.BackColor = System.Drawing.Color.Gray
-        Me.Label8.Location = New System.Drawing.Point(525, 20)
+        Me.Label8.Location = New System.Drawing.Point(445, 20)
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(20, 20)
         Me.Label8.TabIndex = 5
@@ -274,7 +274,7 @@ Partial Class ZigbeeConfigCC2650
         'Label10
         '
         Me.Label10.AutoSize = True
-        Me.Label10.Location = New System.Drawing.Point(190, 52)
+        Me.Label10.Location = New System.Drawing.Point(240, 52)
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(41, 12)
         Me.Label10.TabIndex = 7
@@ -283,7 +283,7 @@ Partial Class ZigbeeConfigCC2650
         'Label1
         '
         Me.Label1.AutoSize = True
-        Me.Label1.Location = New System.Drawing.Point(10, 24)
+        Me.Label1.Location = New System.Drawing.Point(55, 24)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(41, 12)
         Me.Label1.TabIndex = 8
@@ -292,15 +292,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox2
         '
         Me.ComboBox2.FormattingEnabled = True
-        Me.ComboBox2.Location = New System.Drawing.Point(110, 20)
+        Me.ComboBox2.Location = New System.Drawing.Point(150, 20)
         Me.ComboBox2.Name = "ComboBox2"
-        Me.ComboBox2.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox2.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox2.TabIndex = 9
         '
         'Label2
         '
         Me.Label2.AutoSize = True
-        Me.Label2.Location = New System.Drawing.Point(10, 54)
+        Me.Label2.Location = New System.Drawing.Point(55, 54)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(41, 12)
         Me.Label2.TabIndex = 10
@@ -308,24 +308,24 @@ Partial Class ZigbeeConfigCC2650
         '
         'TextBox1
         '
-        Me.TextBox1.Location = New System.Drawing.Point(110, 50)
+        Me.TextBox1.Location = New System.Drawing.Point(150, 50)
         Me.TextBox1.MaxLength = 2
         Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.Size = New System.Drawing.Size(40, 21)
+        Me.TextBox1.Size = New System.Drawing.Size(26, 21)
         Me.TextBox1.TabIndex = 11
         '
         'TextBox4
         '
-        Me.TextBox4.Location = New System.Drawing.Point(155, 50)
+        Me.TextBox4.Location = New System.Drawing.Point(178, 50)
         Me.TextBox4.MaxLength = 2
         Me.TextBox4.Name = "TextBox4"
-        Me.TextBox4.Size = New System.Drawing.Size(40, 21)
+        Me.TextBox4.Size = New System.Drawing.Size(26, 21)
         Me.TextBox4.TabIndex = 12
         '
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(10, 84)
+        Me.Label3.Location = New System.Drawing.Point(55, 84)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(41, 12)
         Me.Label3.TabIndex = 13
@@ -334,15 +334,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox3
         '
         Me.ComboBox3.FormattingEnabled = True
-        Me.ComboBox3.Location = New System.Drawing.Point(110, 80)
+        Me.ComboBox3.Location = New System.Drawing.Point(150, 80)
         Me.ComboBox3.Name = "ComboBox3"
-        Me.ComboBox3.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox3.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox3.TabIndex = 14
         '
         'Label15
         '
         Me.Label15.AutoSize = True
-        Me.Label15.Location = New System.Drawing.Point(10, 114)
+        Me.Label15.Location = New System.Drawing.Point(55, 114)
         Me.Label15.Name = "Label15"
         Me.Label15.Size = New System.Drawing.Size(41, 12)
         Me.Label15.TabIndex = 15
@@ -351,15 +351,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox9
         '
         Me.ComboBox9.FormattingEnabled = True
-        Me.ComboBox9.Location = New System.Drawing.Point(110, 110)
+        Me.ComboBox9.Location = New System.Drawing.Point(150, 110)
         Me.ComboBox9.Name = "ComboBox9"
-        Me.ComboBox9.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox9.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox9.TabIndex = 16
         '
         'Label4
         '
         Me.Label4.AutoSize = True
-        Me.Label4.Location = New System.Drawing.Point(10, 144)
+        Me.Label4.Location = New System.Drawing.Point(55, 144)
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(41, 12)
         Me.Label4.TabIndex = 17
@@ -368,15 +368,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox4
         '
         Me.ComboBox4.FormattingEnabled = True
-        Me.ComboBox4.Location = New System.Drawing.Point(110, 140)
+        Me.ComboBox4.Location = New System.Drawing.Point(150, 140)
         Me.ComboBox4.Name = "ComboBox4"
-        Me.ComboBox4.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox4.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox4.TabIndex = 18
         '
         'Label5
         '
         Me.Label5.AutoSize = True
-        Me.Label5.Location = New System.Drawing.Point(10, 174)
+        Me.Label5.Location = New System.Drawing.Point(55, 174)
         Me.Label5.Name = "Label5"
         Me.Label5.Size = New System.Drawing.Size(41, 12)
         Me.Label5.TabIndex = 19
@@ -384,42 +384,42 @@ Partial Class ZigbeeConfigCC2650
         '
         'TextBox2
         '
-        Me.TextBox2.Location = New System.Drawing.Point(110, 170)
+        Me.TextBox2.Location = New System.Drawing.Point(150, 170)
         Me.TextBox2.MaxLength = 2
         Me.TextBox2.Name = "TextBox2"
-        Me.TextBox2.Size = New System.Drawing.Size(40, 21)
+        Me.TextBox2.Size = New System.Drawing.Size(26, 21)
         Me.TextBox2.TabIndex = 20
         '
         'TextBox5
         '
-        Me.TextBox5.Location = New System.Drawing.Point(155, 170)
+        Me.TextBox5.Location = New System.Drawing.Point(178, 170)
         Me.TextBox5.MaxLength = 2
         Me.TextBox5.Name = "TextBox5"
-        Me.TextBox5.Size = New System.Drawing.Size(40, 21)
+        Me.TextBox5.Size = New System.Drawing.Size(26, 21)
         Me.TextBox5.TabIndex = 21
         '
         'TextBox3
         '
-        Me.TextBox3.Location = New System.Drawing.Point(200, 170)
+        Me.TextBox3.Location = New System.Drawing.Point(206, 170)
         Me.TextBox3.MaxLength = 2
         Me.TextBox3.Name = "TextBox3"
-        Me.TextBox3.Size = New System.Drawing.Size(40, 21)
+        Me.TextBox3.Size = New System.Drawing.Size(26, 21)
         Me.TextBox3.TabIndex = 22
         Me.TextBox3.Visible = False
         '
         'TextBox6
         '
-        Me.TextBox6.Location = New System.Drawing.Point(245, 170)
+        Me.TextBox6.Location = New System.Drawing.Point(234, 170)
         Me.TextBox6.MaxLength = 2
         Me.TextBox6.Name = "TextBox6"
-        Me.TextBox6.Size = New System.Drawing.Size(40, 21)
+        Me.TextBox6.Size = New System.Drawing.Size(26, 21)
         Me.TextBox6.TabIndex = 23
         Me.TextBox6.Visible = False
         '
         'Label11
         '
         Me.Label11.AutoSize = True
-        Me.Label11.Location = New System.Drawing.Point(310, 24)
+        Me.Label11.Location = New System.Drawing.Point(300, 24)
         Me.Label11.Name = "Label11"
         Me.Label11.Size = New System.Drawing.Size(41, 12)
         Me.Label11.TabIndex = 24
@@ -428,15 +428,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox5
         '
         Me.ComboBox5.FormattingEnabled = True
-        Me.ComboBox5.Location = New System.Drawing.Point(420, 20)
+        Me.ComboBox5.Location = New System.Drawing.Point(400, 20)
         Me.ComboBox5.Name = "ComboBox5"
-        Me.ComboBox5.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox5.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox5.TabIndex = 25
         '
         'Label12
         '
         Me.Label12.AutoSize = True
-        Me.Label12.Location = New System.Drawing.Point(310, 54)
+        Me.Label12.Location = New System.Drawing.Point(300, 54)
         Me.Label12.Name = "Label12"
         Me.Label12.Size = New System.Drawing.Size(41, 12)
         Me.Label12.TabIndex = 26
@@ -445,15 +445,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox6
         '
         Me.ComboBox6.FormattingEnabled = True
-        Me.ComboBox6.Location = New System.Drawing.Point(420, 50)
+        Me.ComboBox6.Location = New System.Drawing.Point(400, 50)
         Me.ComboBox6.Name = "ComboBox6"
-        Me.ComboBox6.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox6.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox6.TabIndex = 27
         '
         'Label13
         '
         Me.Label13.AutoSize = True
-        Me.Label13.Location = New System.Drawing.Point(310, 84)
+        Me.Label13.Location = New System.Drawing.Point(300, 84)
         Me.Label13.Name = "Label13"
         Me.Label13.Size = New System.Drawing.Size(41, 12)
         Me.Label13.TabIndex = 28
@@ -462,15 +462,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox7
         '
         Me.ComboBox7.FormattingEnabled = True
-        Me.ComboBox7.Location = New System.Drawing.Point(420, 80)
+        Me.ComboBox7.Location = New System.Drawing.Point(400, 80)
         Me.ComboBox7.Name = "ComboBox7"
-        Me.ComboBox7.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox7.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox7.TabIndex = 29
         '
         'Label14
         '
         Me.Label14.AutoSize = True
-        Me.Label14.Location = New System.Drawing.Point(310, 114)
+        Me.Label14.Location = New System.Drawing.Point(300, 114)
         Me.Label14.Name = "Label14"
         Me.Label14.Size = New System.Drawing.Size(41, 12)
         Me.Label14.TabIndex = 30
@@ -479,15 +479,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox8
         '
         Me.ComboBox8.FormattingEnabled = True
-        Me.ComboBox8.Location = New System.Drawing.Point(420, 110)
+        Me.ComboBox8.Location = New System.Drawing.Point(400, 110)
         Me.ComboBox8.Name = "ComboBox8"
-        Me.ComboBox8.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox8.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox8.TabIndex = 31
         '
         'Label27
         '
         Me.Label27.AutoSize = True
-        Me.Label27.Location = New System.Drawing.Point(310, 144)
+        Me.Label27.Location = New System.Drawing.Point(300, 144)
         Me.Label27.Name = "Label27"
         Me.Label27.Size = New System.Drawing.Size(41, 12)
         Me.Label27.TabIndex = 32
@@ -496,15 +496,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox18
         '
         Me.ComboBox18.FormattingEnabled = True
-        Me.ComboBox18.Location = New System.Drawing.Point(420, 140)
+        Me.ComboBox18.Location = New System.Drawing.Point(400, 140)
         Me.ComboBox18.Name = "ComboBox18"
-        Me.ComboBox18.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox18.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox18.TabIndex = 33
         '
         'Label28
         '
         Me.Label28.AutoSize = True
-        Me.Label28.Location = New System.Drawing.Point(310, 174)
+        Me.Label28.Location = New System.Drawing.Point(300, 174)
         Me.Label28.Name = "Label28"
         Me.Label28.Size = New System.Drawing.Size(41, 12)
         Me.Label28.TabIndex = 34
@@ -512,68 +512,68 @@ Partial Class ZigbeeConfigCC2650
         '
         'TextBox13
         '
-        Me.TextBox13.Location = New System.Drawing.Point(420, 170)
+        Me.TextBox13.Location = New System.Drawing.Point(400, 170)
         Me.TextBox13.MaxLength = 2
         Me.TextBox13.Name = "TextBox13"
-        Me.TextBox13.Size = New System.Drawing.Size(40, 21)
+        Me.TextBox13.Size = New System.Drawing.Size(26, 21)
         Me.TextBox13.TabIndex = 35
         '
         'TextBox14
         '
-        Me.TextBox14.Location = New System.Drawing.Point(465, 170)
+        Me.TextBox14.Location = New System.Drawing.Point(428, 170)
         Me.TextBox14.MaxLength = 2
         Me.TextBox14.Name = "TextBox14"
-        Me.TextBox14.Size = New System.Drawing.Size(40, 21)
+        Me.TextBox14.Size = New System.Drawing.Size(26, 21)
         Me.TextBox14.TabIndex = 36
         '
         'TextBox15
         '
-        Me.TextBox15.Location = New System.Drawing.Point(510, 170)
+        Me.TextBox15.Location = New System.Drawing.Point(456, 170)
         Me.TextBox15.MaxLength = 2
         Me.TextBox15.Name = "TextBox15"
-        Me.TextBox15.Size = New System.Drawing.Size(40, 21)
+        Me.TextBox15.Size = New System.Drawing.Size(26, 21)
         Me.TextBox15.TabIndex = 37
         '
         'TextBox16
         '
-        Me.TextBox16.Location = New System.Drawing.Point(555, 170)
+        Me.TextBox16.Location = New System.Drawing.Point(484, 170)
         Me.TextBox16.MaxLength = 2
         Me.TextBox16.Name = "TextBox16"
-        Me.TextBox16.Size = New System.Drawing.Size(40, 21)
+        Me.TextBox16.Size = New System.Drawing.Size(26, 21)
         Me.TextBox16.TabIndex = 38
         '
         'Button2
         '
         Me.Button2.Location = New System.Drawing.Point(10, 205)
         Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(140, 32)
+        Me.Button2.Size = New System.Drawing.Size(120, 32)
         Me.Button2.TabIndex = 39
         Me.Button2.Text = "Button2"
         Me.Button2.UseVisualStyleBackColor = True
         '
         'Button3
         '
-        Me.Button3.Location = New System.Drawing.Point(155, 205)
+        Me.Button3.Location = New System.Drawing.Point(137, 205)
         Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(140, 32)
+        Me.Button3.Size = New System.Drawing.Size(120, 32)
         Me.Button3.TabIndex = 40
         Me.Button3.Text = "Button3"
         Me.Button3.UseVisualStyleBackColor = True
         '
         'Button4
         '
-        Me.Button4.Location = New System.Drawing.Point(300, 205)
+        Me.Button4.Location = New System.Drawing.Point(264, 205)
         Me.Button4.Name = "Button4"
-        Me.Button4.Size = New System.Drawing.Size(140, 32)
+        Me.Button4.Size = New System.Drawing.Size(120, 32)
         Me.Button4.TabIndex = 41
         Me.Button4.Text = "Button4"
         Me.Button4.UseVisualStyleBackColor = True
         '
         'Button5
         '
-        Me.Button5.Location = New System.Drawing.Point(445, 205)
+        Me.Button5.Location = New System.Drawing.Point(391, 205)
         Me.Button5.Name = "Button5"
-        Me.Button5.Size = New System.Drawing.Size(140, 32)
+        Me.Button5.Size = New System.Drawing.Size(120, 32)
         Me.Button5.TabIndex = 42
         Me.Button5.Text = "Button5"
         Me.Button5.UseVisualStyleBackColor = True
@@ -582,14 +582,14 @@ Partial Class ZigbeeConfigCC2650
         '
         Me.RichTextBox1.Location = New System.Drawing.Point(8, 18)
         Me.RichTextBox1.Name = "RichTextBox1"
-        Me.RichTextBox1.Size = New System.Drawing.Size(584, 184)
+        Me.RichTextBox1.Size = New System.Drawing.Size(504, 184)
         Me.RichTextBox1.TabIndex = 43
         Me.RichTextBox1.Text = ""
         '
         'Label25
         '
         Me.Label25.AutoSize = True
-        Me.Label25.Location = New System.Drawing.Point(10, 24)
+        Me.Label25.Location = New System.Drawing.Point(55, 24)
         Me.Label25.Name = "Label25"
         Me.Label25.Size = New System.Drawing.Size(41, 12)
         Me.Label25.TabIndex = 44
@@ -598,15 +598,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox16
         '
         Me.ComboBox16.FormattingEnabled = True
-        Me.ComboBox16.Location = New System.Drawing.Point(110, 20)
+        Me.ComboBox16.Location = New System.Drawing.Point(150, 20)
         Me.ComboBox16.Name = "ComboBox16"
-        Me.ComboBox16.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox16.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox16.TabIndex = 45
         '
         'Label24
         '
         Me.Label24.AutoSize = True
-        Me.Label24.Location = New System.Drawing.Point(10, 54)
+        Me.Label24.Location = New System.Drawing.Point(55, 54)
         Me.Label24.Name = "Label24"
         Me.Label24.Size = New System.Drawing.Size(41, 12)
         Me.Label24.TabIndex = 46
@@ -614,24 +614,24 @@ Partial Class ZigbeeConfigCC2650
         '
         'TextBox12
         '
-        Me.TextBox12.Location = New System.Drawing.Point(110, 50)
+        Me.TextBox12.Location = New System.Drawing.Point(150, 50)
         Me.TextBox12.MaxLength = 2
         Me.TextBox12.Name = "TextBox12"
-        Me.TextBox12.Size = New System.Drawing.Size(40, 21)
+        Me.TextBox12.Size = New System.Drawing.Size(26, 21)
         Me.TextBox12.TabIndex = 47
         '
         'TextBox9
         '
-        Me.TextBox9.Location = New System.Drawing.Point(155, 50)
+        Me.TextBox9.Location = New System.Drawing.Point(178, 50)
         Me.TextBox9.MaxLength = 2
         Me.TextBox9.Name = "TextBox9"
-        Me.TextBox9.Size = New System.Drawing.Size(40, 21)
+        Me.TextBox9.Size = New System.Drawing.Size(26, 21)
         Me.TextBox9.TabIndex = 48
         '
         'Label23
         '
         Me.Label23.AutoSize = True
-        Me.Label23.Location = New System.Drawing.Point(10, 84)
+        Me.Label23.Location = New System.Drawing.Point(55, 84)
         Me.Label23.Name = "Label23"
         Me.Label23.Size = New System.Drawing.Size(41, 12)
         Me.Label23.TabIndex = 49
@@ -640,15 +640,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox15
         '
         Me.ComboBox15.FormattingEnabled = True
-        Me.ComboBox15.Location = New System.Drawing.Point(110, 80)
+        Me.ComboBox15.Location = New System.Drawing.Point(150, 80)
         Me.ComboBox15.Name = "ComboBox15"
-        Me.ComboBox15.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox15.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox15.TabIndex = 50
         '
         'Label26
         '
         Me.Label26.AutoSize = True
-        Me.Label26.Location = New System.Drawing.Point(10, 114)
+        Me.Label26.Location = New System.Drawing.Point(55, 114)
         Me.Label26.Name = "Label26"
         Me.Label26.Size = New System.Drawing.Size(41, 12)
         Me.Label26.TabIndex = 51
@@ -657,15 +657,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox17
         '
         Me.ComboBox17.FormattingEnabled = True
-        Me.ComboBox17.Location = New System.Drawing.Point(110, 110)
+        Me.ComboBox17.Location = New System.Drawing.Point(150, 110)
         Me.ComboBox17.Name = "ComboBox17"
-        Me.ComboBox17.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox17.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox17.TabIndex = 52
         '
         'Label22
         '
         Me.Label22.AutoSize = True
-        Me.Label22.Location = New System.Drawing.Point(10, 144)
+        Me.Label22.Location = New System.Drawing.Point(55, 144)
         Me.Label22.Name = "Label22"
         Me.Label22.Size = New System.Drawing.Size(41, 12)
         Me.Label22.TabIndex = 53
@@ -674,15 +674,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox14
         '
         Me.ComboBox14.FormattingEnabled = True
-        Me.ComboBox14.Location = New System.Drawing.Point(110, 140)
+        Me.ComboBox14.Location = New System.Drawing.Point(150, 140)
         Me.ComboBox14.Name = "ComboBox14"
-        Me.ComboBox14.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox14.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox14.TabIndex = 54
         '
         'Label21
         '
         Me.Label21.AutoSize = True
-        Me.Label21.Location = New System.Drawing.Point(10, 174)
+        Me.Label21.Location = New System.Drawing.Point(55, 174)
         Me.Label21.Name = "Label21"
         Me.Label21.Size = New System.Drawing.Size(41, 12)
         Me.Label21.TabIndex = 55
@@ -690,24 +690,24 @@ Partial Class ZigbeeConfigCC2650
         '
         'TextBox11
         '
-        Me.TextBox11.Location = New System.Drawing.Point(110, 170)
+        Me.TextBox11.Location = New System.Drawing.Point(150, 170)
         Me.TextBox11.MaxLength = 2
         Me.TextBox11.Name = "TextBox11"
-        Me.TextBox11.Size = New System.Drawing.Size(40, 21)
+        Me.TextBox11.Size = New System.Drawing.Size(26, 21)
         Me.TextBox11.TabIndex = 56
         '
         'TextBox8
         '
-        Me.TextBox8.Location = New System.Drawing.Point(155, 170)
+        Me.TextBox8.Location = New System.Drawing.Point(178, 170)
         Me.TextBox8.MaxLength = 2
         Me.TextBox8.Name = "TextBox8"
-        Me.TextBox8.Size = New System.Drawing.Size(40, 21)
+        Me.TextBox8.Size = New System.Drawing.Size(26, 21)
         Me.TextBox8.TabIndex = 57
         '
         'Label19
         '
         Me.Label19.AutoSize = True
-        Me.Label19.Location = New System.Drawing.Point(10, 204)
+        Me.Label19.Location = New System.Drawing.Point(55, 204)
         Me.Label19.Name = "Label19"
         Me.Label19.Size = New System.Drawing.Size(41, 12)
         Me.Label19.TabIndex = 58
@@ -716,15 +716,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox13
         '
         Me.ComboBox13.FormattingEnabled = True
-        Me.ComboBox13.Location = New System.Drawing.Point(110, 200)
+        Me.ComboBox13.Location = New System.Drawing.Point(150, 200)
         Me.ComboBox13.Name = "ComboBox13"
-        Me.ComboBox13.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox13.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox13.TabIndex = 59
         '
         'Label18
         '
         Me.Label18.AutoSize = True
-        Me.Label18.Location = New System.Drawing.Point(10, 234)
+        Me.Label18.Location = New System.Drawing.Point(55, 234)
         Me.Label18.Name = "Label18"
         Me.Label18.Size = New System.Drawing.Size(41, 12)
         Me.Label18.TabIndex = 60
@@ -733,15 +733,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox12
         '
         Me.ComboBox12.FormattingEnabled = True
-        Me.ComboBox12.Location = New System.Drawing.Point(110, 230)
+        Me.ComboBox12.Location = New System.Drawing.Point(150, 230)
         Me.ComboBox12.Name = "ComboBox12"
-        Me.ComboBox12.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox12.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox12.TabIndex = 61
         '
         'Label17
         '
         Me.Label17.AutoSize = True
-        Me.Label17.Location = New System.Drawing.Point(10, 264)
+        Me.Label17.Location = New System.Drawing.Point(55, 264)
         Me.Label17.Name = "Label17"
         Me.Label17.Size = New System.Drawing.Size(41, 12)
         Me.Label17.TabIndex = 62
@@ -750,15 +750,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox11
         '
         Me.ComboBox11.FormattingEnabled = True
-        Me.ComboBox11.Location = New System.Drawing.Point(110, 260)
+        Me.ComboBox11.Location = New System.Drawing.Point(150, 260)
         Me.ComboBox11.Name = "ComboBox11"
-        Me.ComboBox11.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox11.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox11.TabIndex = 63
         '
         'Label16
         '
         Me.Label16.AutoSize = True
-        Me.Label16.Location = New System.Drawing.Point(10, 294)
+        Me.Label16.Location = New System.Drawing.Point(55, 294)
         Me.Label16.Name = "Label16"
         Me.Label16.Size = New System.Drawing.Size(41, 12)
         Me.Label16.TabIndex = 64
@@ -767,15 +767,15 @@ Partial Class ZigbeeConfigCC2650
         'ComboBox10
         '
         Me.ComboBox10.FormattingEnabled = True
-        Me.ComboBox10.Location = New System.Drawing.Point(110, 290)
+        Me.ComboBox10.Location = New System.Drawing.Point(150, 290)
         Me.ComboBox10.Name = "ComboBox10"
-        Me.ComboBox10.Size = New System.Drawing.Size(150, 20)
+        Me.ComboBox10.Size = New System.Drawing.Size(95, 20)
         Me.ComboBox10.TabIndex = 65
         '
         'Label20
         '
         Me.Label20.AutoSize = True
-        Me.Label20.Location = New System.Drawing.Point(10, 324)
+        Me.Label20.Location = New System.Drawing.Point(55, 324)
         Me.Label20.Name = "Label20"
         Me.Label20.Size = New System.Drawing.Size(41, 12)
         Me.Label20.TabIndex = 66
@@ -783,19 +783,19 @@ Partial Class ZigbeeConfigCC2650
         '
         'TextBox10
         '
-        Me.TextBox10.Location = New System.Drawing.Point(110, 320)
+        Me.TextBox10.Location = New System.Drawing.Point(150, 320)
         Me.TextBox10.MaxLength = 2
         Me.TextBox10.Name = "TextBox10"
-        Me.TextBox10.Size = New System.Drawing.Size(40, 21)
+        Me.TextBox10.Size = New System.Drawing.Size(26, 21)
         Me.TextBox10.TabIndex = 67
         Me.TextBox10.Visible = False
         '
         'TextBox7
         '
-        Me.TextBox7.Location = New System.Drawing.Point(155, 320)
+        Me.TextBox7.Location = New System.Drawing.Point(178, 320)
         Me.TextBox7.MaxLength = 2
         Me.TextBox7.Name = "TextBox7"
-        Me.TextBox7.Size = New System.Drawing.Size(40, 21)
+        Me.TextBox7.Size = New System.Drawing.Size(26, 21)
         Me.TextBox7.TabIndex = 68
         Me.TextBox7.Visible = False
         '
@@ -803,7 +803,7 @@ Partial Class ZigbeeConfigCC2650
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(624, 571)
+        Me.ClientSize = New System.Drawing.Size(544, 571)
         Me.Controls.Add(Me.GroupBox4)
         Me.Controls.Add(Me.GroupBox3)
         Me.Controls.Add(Me.GroupBox2)
