@@ -59,7 +59,11 @@ Public Class StandIn
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each running In processes
-            If Not running.HasExited Then running.Kill()
+            Try
+                running.Kill()
+            Catch ex As Exception When running.HasExited
+                ' socat ends by itself once the program has closed its side.
+            End Try
             running.WaitForExit()
         Next
     End Sub
