@@ -308,13 +308,7 @@ Partial Public Class ZigbeeConfigCC2650
 
         ' Button3 is enabled only while the last built instruction carries no error flag.
         If config_writeInstruction_error = False Then
-            Dim temp_String As String
-            temp_String = ""
-            ' Writes one hex value per byte, each followed by a space.
-            For i = 0 To config_writeAll_instruction.Length - 1
-                temp_String = temp_String + value_to_Hex_String(config_writeAll_instruction(i)) + " "
-            Next
-            RichTextBox1.Text = RichTextBox1.Text + temp_String + vbNewLine + vbNewLine
+            RichTextBox1.Text = RichTextBox1.Text + hexText(config_writeAll_instruction, 0, config_writeAll_instruction.Length) + vbNewLine + vbNewLine
             Button3.Enabled = True
         Else
             RichTextBox1.Text = RichTextBox1.Text + T404(language) + vbNewLine
