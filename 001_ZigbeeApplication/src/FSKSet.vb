@@ -811,6 +811,10 @@ Public Class FSKSet
         butonEnableCtl()
     End Sub
 
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        LoraHelp.Show()
+    End Sub
+
 
     ''' <summary>
     ''' Sends the 7-byte restart command and arms a 300 ms reply window.

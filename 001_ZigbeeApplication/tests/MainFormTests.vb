@@ -25,7 +25,9 @@ Public Class MainFormTests
     Public Sub LoraHelpShowsItsPictureUnderItsTitle()
         Screen.OnUiThread(
             Sub()
-                Dim help = Screen.OpenFromMain(Of LoraHelp)(1, Function(m) m.Button4)
+                Dim fsk = Screen.OpenFromMain(Of FSKSet)(1, Function(m) m.Button2)
+                fsk.Button1.PerformClick()
+                Dim help = Screen.WaitForScreen(Of LoraHelp)()
                 Assert.Equal(languageSelect.T399(1), help.Text)
                 Assert.NotNull(help.PictureBox1.Image)
                 Assert.Equal(New Size(800, 450), help.PictureBox1.Image.Size)

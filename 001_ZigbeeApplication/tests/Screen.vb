@@ -56,6 +56,13 @@ Public Module Screen
         main.Show()
         If language = 1 Then main.RadioButton2.Checked = True Else main.RadioButton1.Checked = True
         button(main).PerformClick()
+        Return WaitForScreen(Of T)()
+    End Function
+
+    ''' <summary>
+    ''' Waits until a window of type T is open and visible, and returns it.
+    ''' </summary>
+    Public Function WaitForScreen(Of T As Form)() As T
         Dim screen As T = Nothing
         PumpUntil(Function()
                       screen = Application.OpenForms.OfType(Of T)().FirstOrDefault()
