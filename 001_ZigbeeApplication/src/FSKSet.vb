@@ -457,13 +457,20 @@ Public Class FSKSet
             A2Count = (FSKSetParameter.FSK_linkCounter Mod 8)
 
             ' PortName cannot be changed on an open SerialPort. Every receive tick closes the
-            ' port, so it is closed again by the next attempt.
-            MyComPort.PortName = ComboBox1.Text
-            MyComPort.BaudRate = FSKSetParameter.FSKString_BraudRate(A2Count + 1)
-            MyComPort.Parity = FSKSetParameter.FSKString_selectParity(A1Count + 1)
-            If MyComPort.IsOpen = False Then
-                MyComPort.Open()
-            End If
+            ' port, so it is closed again by the next attempt. A port that cannot be opened ends
+            ' the search in the link-error state.
+            Try
+                MyComPort.PortName = ComboBox1.Text
+                MyComPort.BaudRate = FSKSetParameter.FSKString_BraudRate(A2Count + 1)
+                MyComPort.Parity = FSKSetParameter.FSKString_selectParity(A1Count + 1)
+                If MyComPort.IsOpen = False Then
+                    MyComPort.Open()
+                End If
+            Catch ex As Exception
+                FSKSetParameter.FSKsys_StatusCount = FSKSetParameter.FSKsys_LinkError
+                butonEnableCtl()
+                Exit Sub
+            End Try
 
             ' The link command is always sent as 7 bytes.
             MyComPort.Write(FSKSetParameter.FSKIns_LinkModule, 0, 7)
@@ -481,13 +488,19 @@ Public Class FSKSet
 
         Else
 
-            MyComPort.PortName = ComboBox1.Text
-            MyComPort.BaudRate = ComboBox2.Text
-            ' Blocks the UI thread for 100 ms before the port is opened.
-            System.Threading.Thread.Sleep(100)
-            If MyComPort.IsOpen = False Then
-                MyComPort.Open()
-            End If
+            Try
+                MyComPort.PortName = ComboBox1.Text
+                MyComPort.BaudRate = ComboBox2.Text
+                ' Blocks the UI thread for 100 ms before the port is opened.
+                System.Threading.Thread.Sleep(100)
+                If MyComPort.IsOpen = False Then
+                    MyComPort.Open()
+                End If
+            Catch ex As Exception
+                FSKSetParameter.FSKsys_StatusCount = FSKSetParameter.FSKsys_LinkError
+                butonEnableCtl()
+                Exit Sub
+            End Try
 
             ' Counter 0, 1 and 2 map to None, Odd and Even. The receive tick stops after counter
             ' 2.
@@ -713,6 +726,9 @@ Public Class FSKSet
                     Timer_display.Enabled = True
 
                 Else
+                    ' The link still stands, so the screen goes back to the linked state.
+                    FSKSetParameter.FSKsys_StatusCount = FSKSetParameter.FSKsys_Linked
+                    butonEnableCtl()
                     MessageBox.Show("Read Data Error")
                 End If
         End Select

@@ -200,7 +200,7 @@ Module FileApp
         For i = 0 To fileLenCount - 2
             Dim strs As String()
             strs = Split(strArray(i), ",")
-            If strs.Length < 9 Then
+            If strs.Length < 10 Then
                 Continue For
             End If
             ' cuttentCount ends as the index of the last accepted line. Lines skipped before it
@@ -372,7 +372,7 @@ Module FileApp
     Public Function readTextFile(ByRef fileName As String) As String
         Dim strTemp As String
         strTemp = ""
-        Dim fileStream_1 As New System.IO.StreamReader(fLocationCard, System.Text.Encoding.Default)
+        Dim fileStream_1 As New System.IO.StreamReader(fileName, System.Text.Encoding.Default)
         strTemp = fileStream_1.ReadToEnd()
         fileStream_1.Close()
         fileStream_1.Dispose()
@@ -614,13 +614,15 @@ Module FileApp
         Dim lastRow As Integer = Form4.DataGridView1.RowCount - 1
         Dim i As Object
 
-        ' Removing a row moves the later rows up one index. The loop bound is fixed when the loop
-        ' starts, so indexes past the shrinking end are left to the Try block.
+        ' Removing a row moves the later rows up one index, so the same index is checked again.
+        ' The loop bound is fixed when the loop starts, so indexes past the shrinking end are left
+        ' to the Try block.
         For i = 0 To lastRow
 
             Try
                 If Form4.DataGridView1.Rows(i).Cells.Item(12).Value = T051(language) Then
                     Form4.DataGridView1.Rows.RemoveAt(i)
+                    i = i - 1
                     lastRow = lastRow - 1
                     If i > lastRow Then
                         i = lastRow
@@ -719,14 +721,14 @@ Module FileApp
             GoTo gotoLine
         End If
         ' Lines are scanned from the end and lines under 50 characters are skipped. Setting i to 0
-        ' ends the loop, so the last qualifying line names the current log, taken from its
-        ' characters 3-30.
+        ' ends the loop, so the last qualifying line names the current log, taken from the 28
+        ' characters after its first comma (the number before it grows with the counter).
         For i = lineNumbers.Length To 1 Step -1
             If lineNumbers(i - 1).Length < 50 Then
                 Continue For
             End If
             lineNumbers(i - 1) = Trim(lineNumbers(i - 1))
-            receiveDataFile = Mid(lineNumbers(i - 1), 3, 28)
+            receiveDataFile = Mid(lineNumbers(i - 1), InStr(lineNumbers(i - 1), ",") + 1, 28)
             i = 0
         Next
         fReceivedData = Application.StartupPath + "\Data\" + receiveDataFile

@@ -8,4 +8,11 @@ Public Class Form9
         Me.Text = languageSelect.T185(languageSelect.language)
     End Sub
 
+    ''' <summary>
+    ''' Frees the picture and its file; the next opening loads it again.
+    ''' </summary>
+    Private Sub Form9_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        PictureBox1.Image.Dispose()
+    End Sub
+
 End Class

@@ -16,5 +16,6 @@ Module Parameter
     ''' Help pictures, in Pic beside the program.
     ''' </summary>
     Public fHelpLoraMeshC As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Pic", "helpLoraMeshC.png")
+    Public fHelpLoraMeshE As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Pic", "helpLoraMeshE.png")
     Public fHelpZigbeeConfigC As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Pic", "helpZigbeeConfigC.png")
 End Module

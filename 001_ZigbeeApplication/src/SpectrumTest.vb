@@ -48,7 +48,14 @@ Public Class SpectrumTest
                 MyComPort.PortName = ComboBox1.Text
                 MyComPort.BaudRate = 38400
                 MyComPort.Parity = IO.Ports.Parity.None
-                MyComPort.Open()
+                ' A port in use or unplugged is reported in red, and no test starts.
+                Try
+                    MyComPort.Open()
+                Catch ex As Exception
+                    RichTextBox1.Text = T134(language)
+                    RichTextBox1.BackColor = Color.Red
+                    Exit Sub
+                End Try
                 Button1.Text = "停止 断开"
                 spectrum_is_uartOpen = True
                 '开始测试：

@@ -24,13 +24,12 @@ Module TopoMapFunction
         Dim mapName As String = fileFunction.getTopoMapName()
         Dim isExist As Boolean = fileFunction.checkFileExist(mapName)
 
+        ' A missing map file leaves the picture as it is.
         If isExist Then
-
+            ZigbeeTopology.PictureBox2.Image = Image.FromFile(mapName)
         Else
 
         End If
-
-        ZigbeeTopology.PictureBox2.Image = Image.FromFile(mapName)
     End Sub
 
     Public Sub TopoDisplayBiaoChi()
@@ -40,6 +39,7 @@ Module TopoMapFunction
         ' Lines drawn through CreateGraphics go onto the screen surface, not into the image, so
         ' the next repaint wipes them.
         Dim g As Graphics = ZigbeeTopology.PictureBox2.CreateGraphics
+        Dim labelFont As New Font("arial", 10)
         Dim i As Integer
         Dim w, h, ww, hh, m, n
         w = ZigbeeTopology.PictureBox2.Width
@@ -59,17 +59,21 @@ Module TopoMapFunction
         ' biaochi ends at index 35, so the labels need the width and height to stay under 3600
         ' pixels.
         For i = 1 To m
-            g.DrawString(biaochi(i), New Font("arial", 10), Brushes.Green, New Point(i * 100 - 10, 6))
+            g.DrawString(biaochi(i), labelFont, Brushes.Green, New Point(i * 100 - 10, 6))
         Next
         For i = 1 To n
-            g.DrawString(biaochi(i), New Font("arial", 10), Brushes.Green, New Point(6, i * 100 - 10))
+            g.DrawString(biaochi(i), labelFont, Brushes.Green, New Point(6, i * 100 - 10))
         Next
+        labelFont.Dispose()
         g.Dispose()
     End Sub
 
     Public Sub TopoDeletDisplayBiaoChi()
-        ' Reloading the image repaints the box, which removes the grid overlay.
+        ' Reloading the image repaints the box, which removes the grid overlay. The old image is
+        ' disposed, which frees its file.
+        Dim oldImage As Image = ZigbeeTopology.PictureBox2.Image
         ZigbeeTopology.PictureBox2.Image = Nothing
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         TopoLoadLastMap()
     End Sub
 

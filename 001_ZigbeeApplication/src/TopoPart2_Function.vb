@@ -498,7 +498,7 @@ Module TopoPart2
 
 
         For cntx = 0 To P2_MaxRouteGrad
-            For cnty = 0 To P2_TopoDataIndex
+            For cnty = 0 To P2_TopoDataIndex - 1
                 If P2_TopoData(cnty, 5) = cntx Then
                     outPut(cntx) = outPut(cntx) + value_to_Hex_String(P2_TopoData(cnty, 2)) + value_to_Hex_String(P2_TopoData(cnty, 3)) + "/"
                 End If

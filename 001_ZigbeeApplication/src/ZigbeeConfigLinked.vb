@@ -3,8 +3,15 @@ Module ZigbeeConfigLinked
         ' The version is the ninth byte of the reply, so input must hold at least 9 bytes or this
         ' throws before any control is touched.
         ModuleVersion = input(8)
+        ' The home-gateway layouts (76 and doAsVersion_3) lock the role and serial boxes; every
+        ' link opens them first, and those layouts lock them again.
+        ZigbeeConfigCC2650.ComboBox2.Enabled = True
+        ZigbeeConfigCC2650.ComboBox5.Enabled = True
+        ZigbeeConfigCC2650.ComboBox6.Enabled = True
+        ZigbeeConfigCC2650.ComboBox7.Enabled = True
+        ZigbeeConfigCC2650.ComboBox8.Enabled = True
         ' Versions 70 to 76 each have their own case below. A version under 70 falls through both
-        ' checks and changes nothing.
+        ' checks and changes nothing else.
         If ModuleVersion >= 70 And ModuleVersion <= 76 Then
             Select Case ModuleVersion
                 Case 70 ' Zigbee Coordinator
@@ -36,12 +43,10 @@ Module ZigbeeConfigLinked
                     ' ComboBox16 stays disabled for every version from 70 to 76. Only the 77 and
                     ' up layouts enable it and fill it.
                     ZigbeeConfigCC2650.ComboBox16.Enabled = False
-                    ' Coordinator, endpoint and 74 re-enable the antenna choice in case an earlier
+                    ' Every case but 75 and 76 re-enables the antenna choice in case an earlier
                     ' link with 75 or 76 locked it.
                     ZigbeeConfigCC2650.ComboBox9.Enabled = True
 
-                ' The router case does not touch ComboBox9, so it keeps whatever state the
-                ' previous link left.
                 Case 71 ' Zigbee Router
                     ZigbeeConfigCC2650.ComboBox2.Items.Clear()
                     For index As Object = 1 To ZigbeeConfigCC2650.String_pointType.Length - 2 Step 1
@@ -61,6 +66,7 @@ Module ZigbeeConfigLinked
                     Next
                     ZigbeeConfigCC2650.ComboBox14.Text = ZigbeeConfigCC2650.String_TransferType(1)
                     ZigbeeConfigCC2650.ComboBox16.Enabled = False
+                    ZigbeeConfigCC2650.ComboBox9.Enabled = True
 
                 Case 72 'Endpoint
                     ZigbeeConfigCC2650.ComboBox2.Items.Clear()
@@ -84,7 +90,6 @@ Module ZigbeeConfigLinked
                     ZigbeeConfigCC2650.ComboBox16.Enabled = False
                     ZigbeeConfigCC2650.ComboBox9.Enabled = True
 
-                ' Like the router case, ComboBox9 is left as it was here.
                 Case 73 ' IP-Nv
 
                     ZigbeeConfigCC2650.ComboBox2.Items.Clear()
@@ -106,6 +111,7 @@ Module ZigbeeConfigLinked
                     ZigbeeConfigCC2650.ComboBox14.Text = ZigbeeConfigCC2650.String_TransferType(1)
 
                     ZigbeeConfigCC2650.ComboBox16.Enabled = False
+                    ZigbeeConfigCC2650.ComboBox9.Enabled = True
 
                 Case 74
 
@@ -189,8 +195,7 @@ Module ZigbeeConfigLinked
                     ZigbeeConfigCC2650.ComboBox7.Text = T157(language)
                     ZigbeeConfigCC2650.ComboBox8.Text = "None"
 
-                    ' Nothing in this module enables ComboBox2 or ComboBox5 to ComboBox8 again, so
-                    ' they stay locked after this case or doAsVersion_3.
+                    ' They stay locked until the next link opens them.
                     ZigbeeConfigCC2650.ComboBox5.Enabled = False
                     ZigbeeConfigCC2650.ComboBox6.Enabled = False
                     ZigbeeConfigCC2650.ComboBox7.Enabled = False

@@ -368,14 +368,18 @@ Module fileFunction
                 If InStr(sArray(i), titleName1) <> 0 Then
                     Dim s1 As Integer = InStr(sArray(i), pStart)
                     Dim s2 As Integer = InStrRev(sArray(i), pEnd)
-                    value1 = Mid(sArray(i), s1, s2 - s1 + 4)
+                    If s1 > 0 And s2 > 0 Then
+                        value1 = Mid(sArray(i), s1, s2 - s1 + 4)
+                    End If
                 End If
             Next
             For i = 0 To sArray.Length - 1
                 If InStr(sArray(i), titleName2) <> 0 Then
                     Dim s1 As Integer = InStr(sArray(i), pStart)
                     Dim s2 As Integer = InStrRev(sArray(i), pEnd)
-                    value2 = Mid(sArray(i), s1, s2 - s1 + 4)
+                    If s1 > 0 And s2 > 0 Then
+                        value2 = Mid(sArray(i), s1, s2 - s1 + 4)
+                    End If
                 End If
             Next
         End If

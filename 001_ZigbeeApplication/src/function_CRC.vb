@@ -13,10 +13,10 @@ Module function_CRC
         Dim i As New UShort
         Dim wLen As UShort = wDataLen
         i = 0
-        While i <= wLen
+        While i < wLen
             chChar = pchMsg(i)
-            wCRC = wCRCTalbeAbs(((chChar Xor wCRC)) * 15) Xor ((wCRC \ 2) Xor 4)
-            wCRC = wCRCTalbeAbs((((chChar \ 2) Xor 4 Xor wCRC)) * 15) Xor ((wCRC \ 2) Xor 4)
+            wCRC = wCRCTalbeAbs(((chChar Xor wCRC)) And 15) Xor (wCRC \ 16)
+            wCRC = wCRCTalbeAbs((((chChar \ 16) Xor wCRC)) And 15) Xor (wCRC \ 16)
             i = i + 1
         End While
         Return wCRC
@@ -32,7 +32,7 @@ Module function_CRC
         For i = 0 To iLenIn - 1
             wCRCout = CalcCRCModBus(pDataIn(i), wCRCout)
         Next
-        chCRCHIn = wCRCout / 256
+        chCRCHIn = wCRCout \ 256
         chCRCLIn = wCRCout Mod 256
         ' The CRC's low byte moves into the high half of the result, so the two CRC bytes come
         ' back swapped.

@@ -54,7 +54,7 @@ Public Class FSKSetTests
     End Sub
 
     <Fact>
-    Public Sub NoModuleAnsweringEndsInTheLinkErrorState()
+    Public Sub NoModuleAnsweringOrNoPortEndsInTheLinkErrorState()
         Using line As New StandIn(Nothing)
             Screen.OnUiThread(
                 Sub()
@@ -66,6 +66,12 @@ Public Class FSKSetTests
                     Assert.Equal(languageSelect.T140(1), fsk.Label5.Text)
                     Assert.Equal(languageSelect.T141(1), fsk.Label6.Text)
                     Assert.False(fsk.Button3.Enabled)
+
+                    fsk.ComboBox1.Text = ""
+                    fsk.ComboBox2.Text = languageSelect.T310(1)
+                    fsk.Button2.PerformClick()
+                    waitFor(fsk, FSKSetParameter.FSKsys_LinkError)
+                    Assert.True(fsk.ComboBox1.Enabled And fsk.ComboBox2.Enabled)
                 End Sub)
         End Using
     End Sub
@@ -89,7 +95,7 @@ Public Class FSKSetTests
     End Sub
 
     <Fact>
-    Public Sub WriteWithoutAnswerIsRedAndRestartLeavesOnlyLinkOpen()
+    Public Sub RestartLeavesOnlyLinkOpenAndWriteOrReadWithoutAnswerFail()
         Using module1 As New StandIn("fsk", 33)
             Screen.OnUiThread(
                 Sub()
@@ -107,6 +113,14 @@ Public Class FSKSetTests
                     waitFor(fsk, FSKSetParameter.FSKsys_Writed)
                     Assert.EndsWith(languageSelect.T386(1), fsk.RichTextBox1.Text)
                     Assert.Equal(Color.Red, fsk.RichTextBox1.BackColor)
+
+                    ' The failed read's message box is closed as a user would.
+                    Dim closer As New Timer With {.Interval = 100, .Enabled = True}
+                    AddHandler closer.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal).ToList().ForEach(Sub(box) box.Close())
+                    fsk.Button3.PerformClick()
+                    waitFor(fsk, FSKSetParameter.FSKsys_Linked)
+                    closer.Dispose()
+                    Assert.True(fsk.Button3.Enabled And fsk.Button4.Enabled And fsk.Button5.Enabled)
                 End Sub)
         End Using
     End Sub

@@ -39,4 +39,15 @@ Public Class SpectrumTestTests
                 End Sub)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AnUnpluggedPortIsReportedInRed()
+        Screen.OnUiThread(
+            Sub()
+                Dim spectrum = runTest(IO.Path.Combine(IO.Path.GetTempPath(), "no-such-port"))
+                Assert.Equal(languageSelect.T134(0), spectrum.RichTextBox1.Text)
+                Assert.Equal(Color.Red, spectrum.RichTextBox1.BackColor)
+                Assert.False(spectrum.spectrum_is_uartOpen)
+            End Sub)
+    End Sub
 End Class

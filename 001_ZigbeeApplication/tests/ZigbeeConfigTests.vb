@@ -125,6 +125,9 @@ Public Class ZigbeeConfigTests
                 Assert.Equal("115200", zigbee.ComboBox5.Text)
                 ZigbeeConfigLinked.ModuleConfigLinked(New Byte() {&HFA, 6, &HA, 1, &H44, &H54, &H4B, 0, 80, 0})
                 Assert.Equal(5, zigbee.ComboBox4.Items.Count)
+                ' A router after a locking layout gets its role, serial and antenna boxes back.
+                ZigbeeConfigLinked.ModuleConfigLinked(New Byte() {&HFA, 6, &HA, 1, &H44, &H54, &H4B, 0, 71, 0})
+                Assert.True(zigbee.ComboBox2.Enabled And zigbee.ComboBox5.Enabled And zigbee.ComboBox8.Enabled And zigbee.ComboBox9.Enabled)
             End Sub)
     End Sub
 End Class
