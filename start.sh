@@ -13,4 +13,4 @@ trap 'kill $socat_pid ${standin_pid:-} 2>/dev/null || true' EXIT
 while [ ! -e $device ] || [ ! -e /dev/ttyUSB0 ]; do sleep 0.1; done
 mono stubs/bin/Debug/net48/ModuleStandIn.exe --port $device "$@" &
 standin_pid=$!
-LD_PRELOAD="$PWD/stubs/bin/libptyshim.so" MONO_IOMAP=all mono 001_ZigbeeApplication/src/bin/Debug/net48/ZigbeeApplication.exe
+LD_PRELOAD="$PWD/stubs/bin/libptyshim.so" MONO_IOMAP=all mono ZigbeeApplication/src/bin/Debug/net48/ZigbeeApplication.exe
