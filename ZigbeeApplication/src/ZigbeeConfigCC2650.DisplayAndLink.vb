@@ -110,7 +110,7 @@ Partial Public Class ZigbeeConfigCC2650
     Friend WithEvents Label29 As System.Windows.Forms.Label
 
 
-#Region "Display and arragement"
+#Region "Display and arrangement"
 
     ''' <summary>
     ''' Steps the read-back display one stage per 100 ms tick. Each tick first stops the timer, so
