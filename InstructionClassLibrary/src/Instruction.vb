@@ -101,12 +101,10 @@ Public Class Instruction
 
     '组合成一个字符串，用逗号（，）分隔
     Public Function combinToString() As String
-        Dim stringPoint As String = ""
         ' Fields are joined in a fixed order with no quoting, so a comma inside any field shifts
         ' every later field for whoever splits the record. Unset fields come out as empty text.
-        stringPoint = stringPoint & Me.address & "," & Me.description & "," & Me.name & "," & Me.displayRadio & "," & Me.displayColor & _
-                                    "," & Me.locationPointX & "," & Me.locationPointY & "," & Me.mapX & "," & Me.mapY & "," & Me.mapPath
-        Return stringPoint
+        Return Me.address & "," & Me.description & "," & Me.name & "," & Me.displayRadio & "," & Me.displayColor & _
+               "," & Me.locationPointX & "," & Me.locationPointY & "," & Me.mapX & "," & Me.mapY & "," & Me.mapPath
     End Function
 
     '计算校验和
@@ -114,16 +112,14 @@ Public Class Instruction
         ' The result is the low eight bits of the sum of every byte passed in, the final checksum
         ' slot included, so that slot must still be 0 when this is called. Example for the
         ' test-baud-rate frame: FC+00+91+07+97+A7+00 = 722 (0x2D2), giving D2.
-        Dim ChecksumXY As Byte = 0
         Dim sumXY As Integer = 0
         ' The loop counter is a Byte, so the array must hold at most 256 bytes.
         For i As Byte = 0 To instruction.Length - 1
             sumXY = sumXY + instruction(i)
         Next
-        ' Masking keeps the value in 0 to 255, so the assignment to a Byte cannot overflow however
+        ' Masking keeps the value in 0 to 255, so the conversion to a Byte cannot overflow however
         ' large the sum gets.
-        ChecksumXY = sumXY And &HFF
-        Return ChecksumXY
+        Return sumXY And &HFF
     End Function
 
     '测试命令
@@ -293,20 +289,19 @@ Public Class Instruction
         ' Any input other than 1 or 2 leaves these filler bytes in place, and a checksum is still
         ' added (0x15), so the caller gets a frame anyway.
         Dim emptyData() As Byte = {&H1, &H2, &H3, &H4, &H5, &H6, &H0}
-        Dim commandSetRouter() As Byte = {&HFC, &H0, &H91, &H9, &HA9, &HC9, &H0}
-        Dim commandSetCoordinator() As Byte = {&HFC, &H0, &H91, &HA, &HBA, &HDA, &H0}
+        Dim commandSetCoordinator() As Byte = {&HFC, &H0, &H91, &H9, &HA9, &HC9, &H0}
+        Dim commandSetRouter() As Byte = {&HFC, &H0, &H91, &HA, &HBA, &HDA, &H0}
         Select Case input
-            ' Input 1 copies the same six bytes that getInstruction_SetToCoordinator sends,
-            ' whatever this local array is called.
+            ' Input 1 copies the same six bytes that getInstruction_SetToCoordinator sends.
             Case 1
                 For i = 0 To 5
-                    emptyData(i) = commandSetRouter(i)
+                    emptyData(i) = commandSetCoordinator(i)
                 Next
             ' Input 2 copies the same six bytes that getInstruction_SetToRouter sends.
             Case 2
                 ' Only bytes 0 to 5 are copied, so byte 6 stays 0 until the checksum is written.
                 For i = 0 To 5
-                    emptyData(i) = commandSetCoordinator(i)
+                    emptyData(i) = commandSetRouter(i)
                 Next
         End Select
         emptyData(6) = CalcuXY(emptyData)
