@@ -11,9 +11,8 @@ Module function_CRC
         Dim wCRC As UShort = &HFFFF
         Dim chChar As Byte = 0
         Dim i As New UShort
-        Dim wLen As UShort = wDataLen
         i = 0
-        While i < wLen
+        While i < wDataLen
             chChar = pchMsg(i)
             wCRC = wCRCTalbeAbs(((chChar Xor wCRC)) And 15) Xor (wCRC \ 16)
             wCRC = wCRCTalbeAbs((((chChar \ 16) Xor wCRC)) And 15) Xor (wCRC \ 16)
@@ -45,21 +44,19 @@ Module function_CRC
     ''' </summary>
     Public Function CalcCRCModBus(ByVal cDataIn As Byte, ByVal wCRCIn As UShort) As UShort
         Dim j As Object
-        Dim result As UShort = 0
-        Dim save7 As UShort = 0
+        Dim lowBit As UShort = 0
 
         wCRCIn = wCRCIn Xor cDataIn
         For j = 0 To 7
-            save7 = wCRCIn And &H1
+            lowBit = wCRCIn And &H1
             wCRCIn = wCRCIn \ 2
             wCRCIn = wCRCIn And &H7FFF
             ' Reflected form: the bit shifted out is the LSB, and A001 is 8005 bit-reversed.
-            If save7 = 1 Then
+            If lowBit = 1 Then
                 wCRCIn = wCRCIn Xor &HA001
             End If
             wCRCIn = wCRCIn And &HFFFF
         Next
-        result = wCRCIn
-        Return result
+        Return wCRCIn
     End Function
 End Module
