@@ -435,13 +435,13 @@ Public Class FSKSet
     ''' parity and baud rate. Otherwise the chosen baud rate is used and only parity is stepped.
     ''' </summary>
     Private Sub Timer_linkSend_Tick(sender As Object, e As EventArgs) Handles Timer_linkSend.Tick
-        Dim i, jumpCount As Object
+        Dim i As Object
 
-        Dim A1Count, A2Count As Byte
+        Dim parityIndex, baudIndex As Byte
         Dim dis As String
 
-        A1Count = 0
-        A2Count = 0
+        parityIndex = 0
+        baudIndex = 0
         dis = ""
 
         ' The timer is one-shot. Each tick disables it, and the receive tick re-arms it for the
@@ -450,19 +450,19 @@ Public Class FSKSet
 
         If ComboBox2.Text = languageSelect.T310(languageSelect.language) Then
 
-            ' Counter values 0 to 23 cover 3 parities x 8 baud rates: A1Count = counter \ 8 picks
-            ' parity and A2Count = counter Mod 8 picks baud. Example: counter 13 gives A1Count 1
-            ' and A2Count 5, which is baud entry 6 with parity entry 2.
-            A1Count = (FSKSetParameter.FSK_linkCounter \ 8)
-            A2Count = (FSKSetParameter.FSK_linkCounter Mod 8)
+            ' Counter values 0 to 23 cover 3 parities x 8 baud rates: parityIndex = counter \ 8
+            ' picks parity and baudIndex = counter Mod 8 picks baud. Example: counter 13 gives
+            ' parityIndex 1 and baudIndex 5, which is baud entry 6 with parity entry 2.
+            parityIndex = (FSKSetParameter.FSK_linkCounter \ 8)
+            baudIndex = (FSKSetParameter.FSK_linkCounter Mod 8)
 
             ' PortName cannot be changed on an open SerialPort. Every receive tick closes the
             ' port, so it is closed again by the next attempt. A port that cannot be opened ends
             ' the search in the link-error state.
             Try
                 MyComPort.PortName = ComboBox1.Text
-                MyComPort.BaudRate = FSKSetParameter.FSKString_BraudRate(A2Count + 1)
-                MyComPort.Parity = FSKSetParameter.FSKString_selectParity(A1Count + 1)
+                MyComPort.BaudRate = FSKSetParameter.FSKString_BraudRate(baudIndex + 1)
+                MyComPort.Parity = FSKSetParameter.FSKString_selectParity(parityIndex + 1)
                 If MyComPort.IsOpen = False Then
                     MyComPort.Open()
                 End If
@@ -480,8 +480,8 @@ Public Class FSKSet
                 dis = dis & (publicFunction.value_to_Hex_String(FSKSetParameter.FSKIns_LinkModule(i)) & " ")
             Next
             RichTextBox1.Text = RichTextBox1.Text + dis + vbCrLf + vbCrLf
-            Label5.Text = FSKSetParameter.FSKA1(A1Count) & " " & FSKSetParameter.FSKString_BraudRate(A2Count + 1)
-            Label6.Text = FSKSetParameter.FSKA2(A2Count)
+            Label5.Text = FSKSetParameter.FSKString_UartFormat(parityIndex) & " " & FSKSetParameter.FSKString_BraudRate(baudIndex + 1)
+            Label6.Text = FSKSetParameter.FSKString_LinkProgress(baudIndex)
             ' Whatever has arrived after 300 ms is taken as the reply.
             Timer_linkReceive.Interval = 300
             Timer_linkReceive.Enabled = True
@@ -504,9 +504,7 @@ Public Class FSKSet
 
             ' Counter 0, 1 and 2 map to None, Odd and Even. The receive tick stops after counter
             ' 2.
-            jumpCount = FSKSetParameter.FSK_linkCounter + 1
-
-            Select Case jumpCount
+            Select Case FSKSetParameter.FSK_linkCounter + 1
                 Case 1
                     MyComPort.Parity = System.IO.Ports.Parity.None
                 Case 2
@@ -527,8 +525,8 @@ Public Class FSKSet
                 dis = dis & (publicFunction.value_to_Hex_String(FSKSetParameter.FSKIns_LinkModule(i)) & " ")
             Next
             RichTextBox1.Text = RichTextBox1.Text + dis + vbCrLf + vbCrLf
-            Label5.Text = FSKSetParameter.FSKA1(FSKSetParameter.FSK_linkCounter) & " " & ComboBox2.Text
-            Label6.Text = FSKSetParameter.FSKA2(FSKSetParameter.FSK_linkCounter + 2)
+            Label5.Text = FSKSetParameter.FSKString_UartFormat(FSKSetParameter.FSK_linkCounter) & " " & ComboBox2.Text
+            Label6.Text = FSKSetParameter.FSKString_LinkProgress(FSKSetParameter.FSK_linkCounter + 2)
             ' With Parameter.useRemoteLink = 1 the reply window is 3000 ms instead of 300.
             If Parameter.useRemoteLink = 1 Then
                 Timer_linkReceive.Interval = 3000
@@ -546,11 +544,7 @@ Public Class FSKSet
     ''' </summary>
     Private Sub Timer_linkReceive_Tick(sender As Object, e As EventArgs) Handles Timer_linkReceive.Tick
         Dim i As Object
-        Dim voltValue As Object
-        Dim vol As Object
         Dim dis As String
-        Dim dis1 As String
-        dis1 = ""
         Timer_linkReceive.Enabled = False
         ' Starts as an empty array, so the length checks below still work when the port was not
         ' open.
@@ -572,12 +566,9 @@ Public Class FSKSet
         ' FSK_isLinkedtoModule returns 1 or 0, and any non-zero value counts as linked.
         If FSK_isLinkedtoModule(getData) Then
 
-            dis1 = "FSK_linkCounter = " & FSKSetParameter.FSK_linkCounter.ToString
-            RichTextBox1.Text = RichTextBox1.Text + dis1 + vbCrLf
-            voltValue = getData(8)
+            RichTextBox1.Text = RichTextBox1.Text + "FSK_linkCounter = " + FSKSetParameter.FSK_linkCounter.ToString + vbCrLf
             ' Byte 8 is shown with one decimal digit: 33 becomes "3.3".
-            vol = languageSelect.T137(languageSelect.language) & (getData(8) \ 10).ToString & "." & (getData(8) Mod 10).ToString
-            Label6.Text = vol
+            Label6.Text = languageSelect.T137(languageSelect.language) & (getData(8) \ 10).ToString & "." & (getData(8) Mod 10).ToString
 
             FSKSetParameter.FSKsys_StatusCount = FSKSetParameter.FSKsys_Linked
             butonEnableCtl()
@@ -693,7 +684,6 @@ Public Class FSKSet
     ''' </summary>
     Private Sub Timer_readModule_Tick(sender As Object, e As EventArgs) Handles Timer_readModule.Tick
         Dim i As Object
-        Dim endDisplay As Object
         Dim dis As String
 
         Timer_readModule.Enabled = False
@@ -718,7 +708,6 @@ Public Class FSKSet
                 Timer_readModule.Enabled = True
             Case 1
                 If FSK_readDataToConfig(loraSettingParameter.getData, loraSettingParameter.getDataLen) Then
-                    endDisplay = 1
                     ' This runs while the status is still IsReading, so clearing the fields fires
                     ' no rebuild in the field handlers.
                     clearDisplay()
@@ -901,20 +890,16 @@ Public Class FSKSet
     Private Function FSK_readDataToConfig(ByVal dataPackage() As Byte, ByVal inputLen As Byte) As Boolean
 
         Dim i As Object
-        Dim cnt As Byte
         Dim point As Byte
         Dim temp As Byte
         Dim temp1 As Object
         Dim isR As Boolean
-        cnt = 0
         point = 4
         temp = 0
         temp1 = 0
         isR = False
 
         If FSKisRight_readData(dataPackage, inputLen) Then
-
-            cnt = inputLen
 
             FSKSetParameter.FSKconfig.isconfiged = dataPackage(point + 0)
             FSKSetParameter.FSKconfig.pointType = dataPackage(point + 1)
@@ -1023,7 +1008,6 @@ Public Class FSKSet
     Private Function FSKisRight_readData(ByVal input() As Byte, ByVal inputLen As Byte) As Boolean
         Dim isRight As Boolean
         Dim validCount As Byte
-        Dim temp As Byte
 
         isRight = False
         validCount = 0
@@ -1034,8 +1018,7 @@ Public Class FSKSet
             If input(3) = 2 Then validCount = validCount + 1
 
 
-            temp = SupperPointData.getXY(input, input.Length)
-            If temp = input(input.Length - 1) Then validCount = validCount + 1
+            If SupperPointData.getXY(input, input.Length) = input(input.Length - 1) Then validCount = validCount + 1
 
             If validCount = 5 Then
                 isRight = True
@@ -1109,9 +1092,9 @@ Public Class FSKSet
         End If
 
 
-        ' isMACaddressIsFF returns how many MAC bytes are not 255. A non-zero count shows the
+        ' countMACbytesNotFF returns how many MAC bytes are not 255. A non-zero count shows the
         ' address. An all-255 address, the default, leaves both fields blank.
-        If isMACaddressIsFF(FSKSetParameter.FSKconfig.macAdd) Then
+        If countMACbytesNotFF(FSKSetParameter.FSKconfig.macAdd) Then
             addString = ""
             For i = 0 To 7
                 addString = addString & publicFunction.value_to_Hex_String(FSKSetParameter.FSKconfig.macAdd(i))
@@ -1525,7 +1508,7 @@ Public Class FSKSet
 
         FSKSetParameter.FSKIns_WriteModule(point + 39) = FSKSetParameter.FSKconfig.loraTotalSetting
         ' The checksum covers bytes 0 to 46, with index 46 itself still 0 at this point.
-        FSKSetParameter.FSKIns_WriteModule(point + 40) = SupperPointData.getXY(FSKSetParameter.FSKIns_WriteModule, 47)
+        FSKSetParameter.FSKIns_WriteModule(point + 40) = SupperPointData.getXY(FSKSetParameter.FSKIns_WriteModule, FSKSetParameter.FSKIns_WriteModuleLen)
 
     End Sub
     ''' <summary>
@@ -1543,75 +1526,75 @@ Public Class FSKSet
     ''' entry. Entries 8, 9, 18 and 19 are not used here.
     ''' </summary>
     Private Function display_error() As String
-        Dim aa As String
-        aa = ""
+        Dim errorText As String
+        errorText = ""
 
         If FSKSetParameter.FSK_Error_pointType = 1 Then
-            aa = aa & " -- " & FSKSetParameter.FSKErrorList(1)
+            errorText = errorText & " -- " & FSKSetParameter.FSKErrorList(1)
         End If
 
         If FSKSetParameter.FSK_Error_panId = 1 Then
-            aa = aa & " -- " & FSKSetParameter.FSKErrorList(2)
+            errorText = errorText & " -- " & FSKSetParameter.FSKErrorList(2)
         End If
 
         If FSKSetParameter.FSK_Error_channel = 1 Then
-            aa = aa & " -- " & FSKSetParameter.FSKErrorList(3)
+            errorText = errorText & " -- " & FSKSetParameter.FSKErrorList(3)
         End If
 
         If FSKSetParameter.FSK_Error_transModel = 1 Then
-            aa = aa & " -- " & FSKSetParameter.FSKErrorList(4)
+            errorText = errorText & " -- " & FSKSetParameter.FSKErrorList(4)
         End If
 
         If FSKSetParameter.FSK_Error_userAdd = 1 Then
-            aa = aa & " -- " & FSKSetParameter.FSKErrorList(5)
+            errorText = errorText & " -- " & FSKSetParameter.FSKErrorList(5)
         End If
 
         If FSKSetParameter.FSK_Error_braudRate = 1 Then
-            aa = aa & " -- " & FSKSetParameter.FSKErrorList(6)
+            errorText = errorText & " -- " & FSKSetParameter.FSKErrorList(6)
         End If
 
         If FSKSetParameter.FSK_Error_parity = 1 Then
-            aa = aa & " -- " & FSKSetParameter.FSKErrorList(7)
+            errorText = errorText & " -- " & FSKSetParameter.FSKErrorList(7)
         End If
 
         If FSKSetParameter.FSK_Error_fSKTotalSetting = 1 Then
-            aa = aa & " -- " & FSKSetParameter.FSKErrorList(10)
+            errorText = errorText & " -- " & FSKSetParameter.FSKErrorList(10)
         End If
 
         If FSKSetParameter.FSK_Error_prePointType = 1 Then
-            aa = aa & " -- " & FSKSetParameter.FSKErrorList(11)
+            errorText = errorText & " -- " & FSKSetParameter.FSKErrorList(11)
         End If
 
         If FSKSetParameter.FSK_Error_prePanId = 1 Then
-            aa = aa & " -- " & FSKSetParameter.FSKErrorList(12)
+            errorText = errorText & " -- " & FSKSetParameter.FSKErrorList(12)
         End If
 
         If FSKSetParameter.FSK_Error_preChannel = 1 Then
-            aa = aa & " -- " & FSKSetParameter.FSKErrorList(13)
+            errorText = errorText & " -- " & FSKSetParameter.FSKErrorList(13)
         End If
 
         If FSKSetParameter.FSK_Error_preTransModel = 1 Then
-            aa = aa & " -- " & FSKSetParameter.FSKErrorList(14)
+            errorText = errorText & " -- " & FSKSetParameter.FSKErrorList(14)
         End If
 
         If FSKSetParameter.FSK_Error_preUserAdd = 1 Then
-            aa = aa & " -- " & FSKSetParameter.FSKErrorList(15)
+            errorText = errorText & " -- " & FSKSetParameter.FSKErrorList(15)
         End If
 
         If FSKSetParameter.FSK_Error_preBraudRate = 1 Then
-            aa = aa & " -- " & FSKSetParameter.FSKErrorList(16)
+            errorText = errorText & " -- " & FSKSetParameter.FSKErrorList(16)
         End If
 
 
         If FSKSetParameter.FSK_Error_preUartParity = 1 Then
-            aa = aa & " -- " & FSKSetParameter.FSKErrorList(17)
+            errorText = errorText & " -- " & FSKSetParameter.FSKErrorList(17)
         End If
 
         If FSKSetParameter.FSK_Error_preFskTotalSetting = 1 Then
-            aa = aa & " -- " & FSKSetParameter.FSKErrorList(20)
+            errorText = errorText & " -- " & FSKSetParameter.FSKErrorList(20)
         End If
 
-        Return aa
+        Return errorText
 
     End Function
     Private Sub clearErrorIndicate()
@@ -1929,17 +1912,17 @@ Public Class FSKSet
     ''' Counts the bytes among the first eight that are not 255: 0 for an all-FF address, up to 8.
     ''' The array needs at least 8 elements.
     ''' </summary>
-    Private Function isMACaddressIsFF(ByVal input() As Byte) As Byte
+    Private Function countMACbytesNotFF(ByVal input() As Byte) As Byte
         Dim temp1 As Byte
-        Dim isvalid As Byte
+        Dim notFFCount As Byte
         temp1 = 0
-        isvalid = 0
+        notFFCount = 0
         For temp1 = 0 To 7
             If Not input(temp1) = 255 Then
-                isvalid = isvalid + 1
+                notFFCount = notFFCount + 1
             End If
         Next
-        Return isvalid
+        Return notFFCount
     End Function
 
 End Class

@@ -64,15 +64,15 @@ Module FSKSetParameter
     Public FSKString_DataBits() As String = {"没有定义", languageSelect.T156(languageSelect.language)}
     Public FSKString_DataStopBits() As String = {"没有定义", languageSelect.T157(languageSelect.language)}
     Public FSKString_DataXiaoYanBit() As String = {"没有定义", "None", "Odd", "Even"}
-    Public FSKString_selectParity() As String = {"没有定义", CStr(0), CStr(1), CStr(2), CStr(0), CStr(1), CStr(2)}
+    Public FSKString_selectParity() As String = {"没有定义", "0", "1", "2", "0", "1", "2"}
     Public FSKString_ParameterName() As String = {"没有定义", "节点类型", "PAN ID", "频道", "传输模式", "自定义地址", "自定义目标地址", "串口波特率", "数据位", "停止位", "校验位"}
     Public FSKString_Channel() As String = {"没有定义", "C01", "C02", "C03", "C04", "C05", "C06", "C07", "C08", "C09", "C10", "C11", "C12", "C13", "C14", "C15", "C16", "C17", "C18", "C19", "C20", "C21", "C22", "C23", "C24", "C25", "C26", "C27", "C28", "C29", "C30", "C31", "C32", "C33", "C34", "C35", "C36", "C37", "C38", "C39", "C40"}
     Public FSKString_AntennaSelect() As String = {"没有定义", languageSelect.T153(languageSelect.language), languageSelect.T154(languageSelect.language)}
     Public FSKString_EncriptionSelect() As String = {"没有定义", languageSelect.T203(languageSelect.language), languageSelect.T202(languageSelect.language)}
     Public FSKSetting_LoraParameter() As String = {"没有定义", "Lora01", "Lora02", "Lora03", "Lora04", "Lora05", "Lora06", "Lora07", "Lora08", "Lora09", "Lora10", "FSK-30"}
     Public FSK_TotalParameter() As String = {"没有定义", "FSK-01 2.4K", "FSK-02 10K", "FSK-03 19.2K", "FSK-04 100K", "FSK-05 200K"}
-    Public FSKA1() As String = {"8-N-1", "8-O-1", "8-E-1"}
-    Public FSKA2() As String = {"---", "-----", "-------", "--------", "----------", "------------", "--------------", "----------------", "-------------------"}
+    Public FSKString_UartFormat() As String = {"8-N-1", "8-O-1", "8-E-1"}
+    Public FSKString_LinkProgress() As String = {"---", "-----", "-------", "--------", "----------", "------------", "--------------", "----------------", "-------------------"}
 
     Public FSKSetting_Panid As String = "A201"
     Public FSKSetting_selfAdd As String = "6677"
