@@ -43,7 +43,7 @@ Public Class SpectrumTest
         If (spectrum_is_uartOpen = False) Then
             ' Load leaves ComboBox1 empty when there are no ports, and this check then keeps the
             ' port from opening.
-            If ((ComboBox1.Text <> "") And (ComboBox1.Text <> "")) Then
+            If (ComboBox1.Text <> "") Then
 
                 MyComPort.PortName = ComboBox1.Text
                 MyComPort.BaudRate = 38400
@@ -126,8 +126,6 @@ Public Class SpectrumTest
             spectrum_received_data = test_get_Data_from_uart()
 
         End If
-        Dim isOK As Object
-
         Select Case spectrum_testCount
             Case 1
                 ' A reply passes when it has at least 5 bytes and its first three match. Step 4
@@ -136,7 +134,6 @@ Public Class SpectrumTest
                     If (spectrum_received_data(0) = &HFA) And (spectrum_received_data(1) = &H1) And (spectrum_received_data(2) = &HA) Then
                         'OK
                         RichTextBox1.Text = RichTextBox1.Text & "模块设置为外置天线成功" & vbCrLf
-                        isOK = True
                         spectrum_testCount = 2 '进行下一项测试
                         Timer1.Interval = 100
                         Timer1.Enabled = True
@@ -154,7 +151,6 @@ Public Class SpectrumTest
                     If (spectrum_received_data(0) = &HFA) And (spectrum_received_data(1) = &H6) And (spectrum_received_data(2) = &HA) Then
                         'OK
                         RichTextBox1.Text = RichTextBox1.Text & "模块重启成功" & vbCrLf
-                        isOK = True
                         spectrum_testCount = 3 '进行下一项测试
                         Timer1.Interval = 200
                         Timer1.Enabled = True
@@ -193,7 +189,6 @@ Public Class SpectrumTest
                         'OK
                         RichTextBox1.Text = RichTextBox1.Text & "模块设置默认参数成功" & vbCrLf
                         RichTextBox1.BackColor = Color.Green
-                        isOK = True
                     Else
                         RichTextBox1.Text = RichTextBox1.Text & "模块设置默认参数失败" & vbCrLf
                     End If

@@ -118,12 +118,8 @@ Partial Public Class ZigbeeConfigCC2650
             ReDim data(35)
 
             Dim loopZ As Byte
-            Dim tempData As Byte = 0
-            Dim temp() As Byte = New Byte(1) {}
 
             Dim Temp_pro1() As Byte = New Byte(1) {}
-            Dim Temp_pro2() As Byte = New Byte(1) {}
-            Dim Temp_pro3() As Byte = New Byte(1) {}
 
             config_writeInstruction_error = False
 
@@ -340,22 +336,17 @@ Partial Public Class ZigbeeConfigCC2650
             ' fallback. Nothing is left half-set. No message box is shown.
             ReDim data(41)
             Dim loopZ As Byte
-            Dim tempData As Byte = 0
-            Dim temp() As Byte = New Byte(1) {}
 
             Dim Temp_pro1() As Byte = New Byte(1) {}
-            Dim Temp_pro2() As Byte = New Byte(1) {}
-            Dim Temp_pro3() As Byte = New Byte(1) {}
 
             Dim Count_Correct As Byte = 0
-            Dim Count_NotCorrect As Byte = 0
 
             config_writeInstruction_error = False
 
             data(0) = &HFC '头码
             data(1) = &H27
             data(2) = 7    '数据长度
-            Count_NotCorrect = 0 : Count_Correct = 0 '统计有错与工作数量
+            Count_Correct = 0 '统计有错与工作数量
             '-------------------------------------------
             'data3 本模式  添加了发现了发现端点（必填项），取消了协调器发现了的端点
             '-------------------------------------------------------------
@@ -400,7 +391,6 @@ Partial Public Class ZigbeeConfigCC2650
             Temp_pro1 = checkInputParameters(TextBox1.Text)
             If Temp_pro1(0) = 0 Then
                 config_writeInstruction_error = True
-                Count_NotCorrect = Count_NotCorrect + 1
                 ' On error, the mirrored byte in the second group also becomes &HFF, and both
                 ' boxes are marked.
                 data(4) = &HFF
@@ -417,7 +407,6 @@ Partial Public Class ZigbeeConfigCC2650
             Temp_pro1 = checkInputParameters(TextBox4.Text)
             If Temp_pro1(0) = 0 Then
                 config_writeInstruction_error = True
-                Count_NotCorrect = Count_NotCorrect + 1
                 data(5) = &HFF
                 data(21) = &HFF
                 TextBox4.Text = " Error"
@@ -440,7 +429,6 @@ Partial Public Class ZigbeeConfigCC2650
             Next
             If Count_Correct = 0 Then
                 config_writeInstruction_error = True
-                Count_NotCorrect = Count_NotCorrect + 1
                 ComboBox3.Text = "Error"
                 data(6) = 11
                 data(22) = 11
@@ -456,7 +444,6 @@ Partial Public Class ZigbeeConfigCC2650
 
             If Count_Correct = 0 Then
                 config_writeInstruction_error = True
-                Count_NotCorrect = Count_NotCorrect + 1
                 ComboBox4.Text = "Error"
                 data(7) = 1
             End If
@@ -471,7 +458,6 @@ Partial Public Class ZigbeeConfigCC2650
 
             If Count_Correct = 0 Then
                 config_writeInstruction_error = True
-                Count_NotCorrect = Count_NotCorrect + 1
                 ComboBox14.Text = "Error"
                 data(23) = 1
             End If
@@ -484,7 +470,6 @@ Partial Public Class ZigbeeConfigCC2650
                 config_writeInstruction_error = True
                 TextBox2.Text = "Error"
                 data(8) = &HFF
-                Count_NotCorrect = Count_NotCorrect + 1
             Else
                 data(8) = Temp_pro1(1)
             End If
@@ -497,7 +482,6 @@ Partial Public Class ZigbeeConfigCC2650
                 config_writeInstruction_error = True
                 TextBox5.Text = "Error"
                 data(9) = &HFF
-                Count_NotCorrect = Count_NotCorrect + 1
             Else
                 data(9) = Temp_pro1(1)
             End If
@@ -519,7 +503,6 @@ Partial Public Class ZigbeeConfigCC2650
 
             If Temp_pro1(0) = 0 Then
                 config_writeInstruction_error = True
-                Count_NotCorrect = Count_NotCorrect + 1
                 TextBox11.Text = "Error"
                 data(24) = &HFF
             Else
@@ -534,7 +517,6 @@ Partial Public Class ZigbeeConfigCC2650
 
             If Temp_pro1(0) = 0 Then
                 config_writeInstruction_error = True
-                Count_NotCorrect = Count_NotCorrect + 1
                 TextBox8.Text = "Error"
                 data(25) = &HFF
             Else
@@ -551,8 +533,7 @@ Partial Public Class ZigbeeConfigCC2650
             TextBox7.Text = "DD"
 
 
-            ' These inputs were fixed just above, so unlike the other fields no box is marked and
-            ' Count_NotCorrect is not raised.
+            ' These inputs were fixed just above, so unlike the other fields no box is marked.
             Temp_pro1 = checkInputParameters(TextBox3.Text)
             If Temp_pro1(0) = 0 Then
                 config_writeInstruction_error = True
@@ -591,7 +572,6 @@ Partial Public Class ZigbeeConfigCC2650
 
             If Count_Correct = 0 Then
                 config_writeInstruction_error = True
-                Count_NotCorrect = Count_NotCorrect + 1
                 ComboBox5.Text = "Error"
                 ' The fallback baud rate is list entry 6.
                 data(12) = 6
@@ -607,7 +587,6 @@ Partial Public Class ZigbeeConfigCC2650
 
             If Count_Correct = 0 Then
                 config_writeInstruction_error = True
-                Count_NotCorrect = Count_NotCorrect + 1
                 ComboBox13.Text = "Error"
                 data(28) = 6
             End If
@@ -654,7 +633,6 @@ Partial Public Class ZigbeeConfigCC2650
 
             If Count_Correct = 0 Then
                 config_writeInstruction_error = True
-                Count_NotCorrect = Count_NotCorrect + 1
                 data(15) = 1
                 ComboBox8.Text = "Error"
             End If
@@ -671,7 +649,6 @@ Partial Public Class ZigbeeConfigCC2650
                 config_writeInstruction_error = True
                 data(31) = 1
                 ComboBox10.Text = "Error"
-                Count_NotCorrect = Count_NotCorrect + 1
             End If
 
             data(16) = 5 '信道数量
@@ -695,7 +672,6 @@ Partial Public Class ZigbeeConfigCC2650
                 ' minus 1.
                 data(18) = 1
                 ComboBox9.Text = "Error"
-                Count_NotCorrect = Count_NotCorrect + 1
             End If
 
             Count_Correct = 0
@@ -710,7 +686,6 @@ Partial Public Class ZigbeeConfigCC2650
                 config_writeInstruction_error = True
                 data(34) = 1
                 ComboBox17.Text = "Error"
-                Count_NotCorrect = Count_NotCorrect + 1
             End If
 
             ' Byte 35 was the check byte in the older layout. Here it is always 0.
@@ -731,7 +706,6 @@ Partial Public Class ZigbeeConfigCC2650
                 '1st
                 If Temp_pro1(0) = 0 Then
                     config_writeInstruction_error = True
-                    Count_NotCorrect = Count_NotCorrect + 1
                     TextBox13.Text = "Error"
                 Else
                     ' An invalid key byte leaves its packet byte at 0. The error flag is still
@@ -743,7 +717,6 @@ Partial Public Class ZigbeeConfigCC2650
                 '2nd
                 If Temp_pro1(0) = 0 Then
                     config_writeInstruction_error = True
-                    Count_NotCorrect = Count_NotCorrect + 1
                     TextBox14.Text = "Error"
                 Else
                     data(38) = Temp_pro1(1)
@@ -754,7 +727,6 @@ Partial Public Class ZigbeeConfigCC2650
                 '3rd
                 If Temp_pro1(0) = 0 Then
                     config_writeInstruction_error = True
-                    Count_NotCorrect = Count_NotCorrect + 1
                     TextBox15.Text = "Error"
                 Else
                     data(39) = Temp_pro1(1)
@@ -764,7 +736,6 @@ Partial Public Class ZigbeeConfigCC2650
                 '4th
                 If Temp_pro1(0) = 0 Then
                     config_writeInstruction_error = True
-                    Count_NotCorrect = Count_NotCorrect + 1
                     TextBox16.Text = "Error"
                 Else
                     data(40) = Temp_pro1(1)
