@@ -382,12 +382,12 @@ Module FileApp
     Public Function CheckTwoTimer_Interval(ByVal timer_1 As String, ByVal timer_2 As String) As Integer
         Dim timer1 As Integer
         Dim strT, strM, strS
-        Dim timer2, nT, nM, nS
+        Dim timer2
         timer1 = 0
         strT = Mid(timer_1, 1, 2)
         strM = Mid(timer_1, 4, 2)
         strS = Mid(timer_1, 7, 2)
-        timer1 = CType(Val(strT) * 60 * 60 + Val(strM) * 60 + Val(strS), Integer)
+        timer1 = Val(strT) * 60 * 60 + Val(strM) * 60 + Val(strS)
         strT = Mid(timer_2, 1, 2)
         strM = Mid(timer_2, 4, 2)
         strS = Mid(timer_2, 7, 2)
@@ -398,10 +398,10 @@ Module FileApp
         '因为当timer1 = timer2 = 0时，它们实际相差1
 
         If timer2 >= timer1 Then
-            CheckTwoTimer_Interval = CType(timer2 - timer1, Integer)
+            CheckTwoTimer_Interval = timer2 - timer1
         Else
             '跨天情况
-            CheckTwoTimer_Interval = CType(timer2 + (86400 - timer1), Integer)
+            CheckTwoTimer_Interval = timer2 + (86400 - timer1)
         End If
     End Function
     '把一行tr-1的接收数据写入datagridview1，不支持多条数据同时写入---------------------------------------------------------------------------
@@ -411,9 +411,7 @@ Module FileApp
         Dim i As Integer, j1 As Object
         Dim found As Boolean
         Dim found_Name As Boolean
-        Dim tempString As String
         Dim found_Card As Boolean
-        Dim found_Position As Boolean
         ' input(1) is the card ID, input(2) the record code, input(3) the position ID and input(9)
         ' the time.
         DataStorage(0) = input(1)
@@ -458,8 +456,6 @@ Module FileApp
                 End If
             Next
         End If
-
-        found_Position = False
 
         If Checked_Position Then
             get_Selected_Position()

@@ -270,7 +270,7 @@ Module TopoPart2
     Sub P2_getSampleData(ByVal input() As Byte)
         ' The cap of 199 keeps the index within the 1-199 range ramChange accepts. A trailing
         ' partial record is ignored: 30 bytes give 2 records.
-        Dim samNumbers As Byte = CByte(Math.Min(input.Length \ 13, 199))
+        Dim samNumbers As Byte = Math.Min(input.Length \ 13, 199)
         Dim cntx As Object
         Dim cnty As Object
 
@@ -296,8 +296,6 @@ Module TopoPart2
         ' Moves buffer 5 into buffer 1 and zeroes buffer 5.
         P2_receiveData1 = ramChange(P2_receiveData5, P2_receiveData5_index)
         P2_receiveData1_index = P2_receiveData5_index
-
-        Dim on_i As Byte = 2
     End Sub
 
     Function debugInputData(ByVal inPut(,) As Byte, ByVal inIndex As Integer) As Byte(,)

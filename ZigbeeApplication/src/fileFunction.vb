@@ -159,11 +159,9 @@ Module fileFunction
     Public Sub deletTopoTitle(ByVal fileName As String, ByVal title As String)
         If My.Computer.FileSystem.FileExists(fileName) Then
             Dim input As String = ""
-            Dim parameterCount As Integer
             Dim i As Integer = 0
 
             input = config_readTextFile(fileName)
-            parameterCount = input.Length
 
             Dim tName As String = titleStart & title & titleEnd
             Dim haveTitle As Boolean = False
@@ -196,11 +194,9 @@ Module fileFunction
     ''' </summary>
     Public Sub deletTopoTitleInSettingAll(ByVal title As String)
         Dim input As String = ""
-        Dim parameterCount As Integer
         Dim i As Integer = 0
 
         input = topologySettingAll
-        parameterCount = input.Length
 
         Dim tName As String = titleStart & title & titleEnd
         Dim haveTitle As Boolean = False
