@@ -622,9 +622,9 @@ Public Class FSKSet
     ''' otherwise 0.
     ''' </summary>
     Public Function FSK_isLinkedtoModule(ByVal input As Byte()) As Byte
-        Dim i As Byte
+        Dim isLinked As Byte
         Dim validCount As Byte
-        i = 0
+        isLinked = 0
         validCount = 0
         ' Bytes 6 to 9 are not checked here. Byte 8 is read later as the displayed value.
         If input.Length = 10 Then
@@ -637,9 +637,9 @@ Public Class FSKSet
             If input(5) = 84 Then validCount = validCount + 1
         End If
         If validCount = 7 Then
-            i = 1
+            isLinked = 1
         End If
-        Return i
+        Return isLinked
     End Function
     ''' <summary>
     ''' Sends the read command and arms a two-stage timer. The status is set to IsReading first, so
