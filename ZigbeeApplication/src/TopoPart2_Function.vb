@@ -379,7 +379,6 @@ Module TopoPart2
     ''' </summary>
     Function getMaxSamRouteInGrad() As Byte
         Dim cnty As Object
-        Dim outPut As Byte = 0
         Dim MaxSamRouteInGrad As Byte = P2_samRouteNumbers(0, 1)
 
         For cnty = 1 To 199
@@ -388,9 +387,7 @@ Module TopoPart2
             End If
         Next
 
-        outPut = MaxSamRouteInGrad
-
-        Return outPut
+        Return MaxSamRouteInGrad
     End Function
 
 
